@@ -1,0 +1,44 @@
+Imports System.Data.SqlClient
+
+Public NotInheritable Class DataAccess
+
+#Region "Constructors"
+    Public Sub New()
+    End Sub
+#End Region
+
+    Public Shared Function CreateDataHolder(ByVal connectionstring As String, ByVal commandText As String, ByVal tableName As String) As DataSetHolder
+        Dim dm As DataSetHolder = New DataSetHolder()
+        dm.SetDataSet(FillDataSet(connectionstring, commandText, tableName))
+        dm.SetDataTable(dm.GetDataSet().Tables(tableName))
+        dm.SetDataView(dm.GetDataTable().DefaultView)
+        Return dm
+    End Function
+
+    Public Shared Function CreateAdapterHolder(ByVal connectionstring As String, ByVal commandText As String, ByVal tableName As String) As DataAdapterHolder
+        Dim gdp As DataAdapterHolder = New DataAdapterHolder()
+        gdp.SetDataAdapter(New SqlDataAdapter(commandText, connectionstring))
+        Dim cmdBuilder As SqlCommandBuilder = New SqlCommandBuilder(gdp.GetDataAdapter())
+        gdp.GetDataAdapter().Fill(CreateDataHolder(connectionstring, commandText, tableName).GetDataSet(), tableName)
+        Return gdp
+    End Function
+
+    Public Shared Function FillDataSet(ByVal connectionstring As String, ByVal commandText As String, ByVal tableName As String) As DataSet
+        Dim ds As DataSet = New DataSet()
+        Dim dataAdapter As SqlDataAdapter = New SqlDataAdapter(commandText, connectionstring)
+        dataAdapter.Fill(ds, tableName)
+        Return ds
+    End Function
+
+    Public Sub UpdateDataSet(ByVal connectionstring As String, ByVal ds As DataSet, ByVal da As SqlDataAdapter, ByVal commandText As String, ByVal tableName As String)
+        If ds Is Nothing Then
+            Return
+        End If
+        Try
+            If da Is Nothing Then CreateDataHolder(connectionstring, commandText, tableName)
+            ds.EnforceConstraints = False
+            da.Update(ds, tableName)
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class

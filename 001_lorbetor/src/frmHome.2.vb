@@ -1,0 +1,7 @@
+Partial Public Class frmHome
+    Inherits System.Windows.Forms.Form
+
+#Region " Inherited "
+#End Region
+    
+End Class

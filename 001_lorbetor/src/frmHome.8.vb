@@ -609,7 +609,7 @@ Partial Public Class frmHome
     ''' default browser handles it.
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, _
-         ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+         ByVal e As LinkLabelLinkClickedEventArgs)
 
         ' Mark the link as visited. 
         LinkLabel1.Links( _

@@ -78,7 +78,7 @@ Module modVariables
     ''' </summary>
     Public Function PrevInstance() As Boolean
         'validate if an application instance of this process already exists
-        If UBound(Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0 Then
+        If UBound(System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName)) > 0 Then
             Return True
         Else
             Return False

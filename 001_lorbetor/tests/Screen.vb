@@ -1,0 +1,107 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Plays the user at the screen. Each test body runs in a process of its own, started from this
+''' folder as the program is (its install check looks beside the exe, and its End stops the
+''' process): message boxes are closed and their texts kept, and the dialogs the program opens are
+''' answered with the actions queued for their form type.
+''' </summary>
+Public Class Screen
+    Public Shared ReadOnly Messages As New List(Of String)
+    Public Shared ReadOnly Answers As New Dictionary(Of Type, Action(Of Form))
+    Private Shared Inside As Boolean
+
+    ''' <summary>Runs "Class.Method" of this assembly; exit code 0 when it passed.</summary>
+    Public Shared Function Main(ByVal args As String()) As Integer
+        Inside = True
+        Dim ticker As New Timer With {.Interval = 50}
+        AddHandler ticker.Tick, AddressOf Tick
+        ticker.Start()
+        Dim parts = args(0).Split("."c)
+        Dim test = GetType(Screen).Assembly.GetType("lorbetor.Tests." & parts(0))
+        Try
+            test.GetMethod(parts(1)).Invoke(Activator.CreateInstance(test), Nothing)
+        Catch ex As TargetInvocationException
+            Console.WriteLine(ex.InnerException.ToString())
+            Return 1
+        End Try
+        ' Closed dialogs stay owned by the home form; disposed here, not by the finalizer at exit,
+        ' where Mono's Form.Dispose lays out the owner with its fonts already finalized.
+        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+            For Each owned In f.OwnedForms
+                owned.Dispose()
+            Next
+            f.Dispose()
+        Next
+        Return 0
+    End Function
+
+    ''' <summary>In the test runner: runs the calling test in its own process and returns True,
+    ''' so the caller stops; there: returns False, so the test body runs.</summary>
+    Public Shared Function Outside(ByVal test As String, Optional ByVal env As Dictionary(Of String, String) = Nothing, Optional ByVal folder As String = Nothing) As Boolean
+        If Inside Then Return False
+        Dim here = AppDomain.CurrentDomain.BaseDirectory
+        Dim info As New ProcessStartInfo("mono", "lorbetor.Tests.exe " & test) With {
+            .WorkingDirectory = If(folder, here), .UseShellExecute = False,
+            .RedirectStandardOutput = True, .RedirectStandardError = True}
+        info.EnvironmentVariables("MONO_IOMAP") = "all"
+        If env IsNot Nothing Then
+            For Each pair In env
+                info.EnvironmentVariables(pair.Key) = pair.Value
+            Next
+        End If
+        Using p = Process.Start(info)
+            Dim output = p.StandardOutput.ReadToEndAsync()
+            Dim errors = p.StandardError.ReadToEndAsync()
+            If Not p.WaitForExit(120000) Then p.Kill()
+            LastOutput = output.Result & errors.Result
+            LastExitCode = p.ExitCode
+        End Using
+        Return True
+    End Function
+
+    Public Shared LastOutput As String
+    Public Shared LastExitCode As Integer
+
+    ''' <summary>Runs the test in its own process and fails with that process's output unless it passed.</summary>
+    Public Shared Function Apart(ByVal test As String) As Boolean
+        If Not Outside(test) Then Return False
+        Assert.True(LastExitCode = 0, LastOutput)
+        Return True
+    End Function
+
+    Private Shared Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim text = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                Messages.Add(text)
+                Console.WriteLine("message: " & text)
+                f.Close()
+            ElseIf f.Modal AndAlso Answers.ContainsKey(f.GetType()) Then
+                Dim answer = Answers(f.GetType())
+                Answers.Remove(f.GetType())
+                answer(f)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Opens the home form as the program's Main does, through its Load and the trial check.</summary>
+    Public Shared Function Home() As lorbetor.frmHome
+        Dim f As New lorbetor.frmHome()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Server localhost, database Sample, tables listed: the steps later jobs start from.</summary>
+    Public Shared Function Connected() As lorbetor.frmHome
+        Dim f = Home()
+        f.txtServer.Text = "localhost"
+        f.btnServerLogin.PerformClick()
+        f.cmbDatabase.SelectedItem = "Sample"
+        f.btnDatabase.PerformClick()
+        Return f
+    End Function
+End Class

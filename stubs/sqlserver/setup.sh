@@ -1,0 +1,27 @@
+#!/bin/bash
+# Starts the SQL Server stand-in: installs PostgreSQL where it is missing, starts its server,
+# loads the SQL Server catalog into template1 and (re)creates the databases master and Sample.
+# The operating-system user gets a role, so Integrated Security=SSPI (the local socket) works.
+set -euo pipefail
+here="$(cd "$(dirname "$0")" && pwd)"
+if ! command -v pg_lsclusters >/dev/null; then
+    apt-get install -y postgresql >/dev/null
+fi
+if ! pg_lsclusters -h | grep -q .; then
+    pg_createcluster "$(ls /usr/lib/postgresql | sort -n | tail -1)" main >/dev/null
+fi
+read -r ver name _ status _ < <(pg_lsclusters -h | head -1)
+[ "$status" = online ] || pg_ctlcluster "$ver" "$name" start
+# SQL goes in on standard input, so the postgres user needs no access to this folder.
+psql_pg() { su postgres -c "psql -q -v ON_ERROR_STOP=1 -d $1"; }
+me="$(id -un)"
+psql_pg postgres <<SQL
+SELECT 'CREATE ROLE "$me" LOGIN SUPERUSER' WHERE NOT EXISTS (SELECT FROM pg_roles WHERE rolname = '$me')
+\\gexec
+DROP DATABASE IF EXISTS master;
+DROP DATABASE IF EXISTS "Sample";
+SQL
+psql_pg template1 < "$here/catalog.sql"
+psql_pg postgres <<< 'CREATE DATABASE master; CREATE DATABASE "Sample";'
+psql_pg Sample < "$here/sample.sql"
+echo "SQL Server stand-in ready: server localhost, databases master and Sample"

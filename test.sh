@@ -1,0 +1,16 @@
+#!/bin/bash
+# Installs what a fresh Debian machine lacks (Mono, Xvfb, PostgreSQL), starts the SQL Server
+# stand-in, builds everything and runs every test.
+set -euo pipefail
+cd "$(dirname "$0")"
+missing=""
+for package in mono-devel xvfb xauth postgresql; do
+    dpkg -s "$package" >/dev/null 2>&1 || missing="$missing $package"
+done
+if [ -n "$missing" ]; then
+    apt-get update
+    DEBIAN_FRONTEND=noninteractive apt-get install -y $missing
+fi
+bash stubs/sqlserver/setup.sh
+export MONO_IOMAP=all
+xvfb-run -a dotnet test 001_lorbetor/tests/lorbetor.Tests.vbproj

@@ -14,3 +14,6 @@ fi
 bash stubs/sqlserver/setup.sh
 export MONO_IOMAP=all
 xvfb-run -a dotnet test 001_lorbetor/tests/lorbetor.Tests.vbproj
+dotnet test 002_MobileCheckbox/tests/MobileCheckbox.Tests.csproj
+dotnet build 002_MobileCheckbox/example/example.csproj
+mono 002_MobileCheckbox/example/bin/Debug/net48/example.exe

@@ -515,8 +515,8 @@ Partial Public Class frmHome
                             For y = 0 To 0
                                 If arrDetail(4, z) = "Yes" Then
                                     seekFieldDetail(0) = CStr(arrDetail(9, z))
+                                    z = limitDetail - 1
                                 End If
-                                z = limitDetail - 1
                             Next
                         Next
                     End If
@@ -544,8 +544,8 @@ Partial Public Class frmHome
                             For y = 0 To 0
                                 If arrDetail(4, z) = "Yes" And arrDetail(5, z) = 1 Then
                                     seekFieldDetail(0) = CStr(arrDetail(9, z))
+                                    z = limitDetail - 1
                                 End If
-                                z = limitDetail - 1
                             Next
                         Next
                     End If

@@ -80,9 +80,7 @@ Public Class Screen
                 Console.WriteLine("message: " & text)
                 f.Close()
             ElseIf f.Modal AndAlso Answers.ContainsKey(f.GetType()) Then
-                Dim answer = Answers(f.GetType())
-                Answers.Remove(f.GetType())
-                answer(f)
+                Answers(f.GetType())(f)
             End If
         Next
     End Sub
@@ -103,5 +101,39 @@ Public Class Screen
         f.cmbDatabase.SelectedItem = "Sample"
         f.btnDatabase.PerformClick()
         Return f
+    End Function
+
+    ''' <summary>
+    ''' Generates code as a user does: mode, tables (all their fields), layout and a new output
+    ''' folder; a foreign key's display column is CategoryName. Returns the output folder.
+    ''' </summary>
+    Public Shared Function Generate(ByVal view As Boolean, ByVal master As String, ByVal detail As String, ByVal layout As String, Optional ByVal procedure As Boolean = False) As String
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "zenveren-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim f = Connected()
+        f.rbView.Checked = view
+        If detail = "" Then f.rbMaster.Checked = True Else f.rbDetail.Checked = True
+        f.rbStoredProc.Checked = procedure
+        f.rbStatement.Checked = Not procedure
+        f.cmbMaster.SelectedItem = master
+        f.btnSelectAllM.PerformClick()
+        If detail <> "" Then
+            f.cmbDetail.SelectedItem = detail
+            f.btnSelectAllD.PerformClick()
+        End If
+        f.cmbLayout.SelectedItem = layout
+        f.txtPath.Text = folder
+        Answers(GetType(lorbetor.frmDisplayColumn)) = Sub(d)
+                                                          Dim dialog = CType(d, lorbetor.frmDisplayColumn)
+                                                          dialog.cmbDisplayColumn.SelectedItem = "CategoryName"
+                                                          dialog.btnOK.PerformClick()
+                                                      End Sub
+        Answers(GetType(lorbetor.frmDisplayColumnMD)) = Sub(d)
+                                                            Dim dialog = CType(d, lorbetor.frmDisplayColumnMD)
+                                                            dialog.cmbDisplayColumn.SelectedItem = "CategoryName"
+                                                            dialog.btnOK.PerformClick()
+                                                        End Sub
+        f.btnGenerate.PerformClick()
+        Return folder
     End Function
 End Class

@@ -125,7 +125,9 @@ Namespace ADODB
             Using cmd As New NpgsqlCommand(sql, ActiveConnection.Db)
                 For i = 0 To Parameters.Items.Count - 1
                     Dim v = Parameters.Items(i).Value
-                    cmd.Parameters.AddWithValue("p" & i, If(v Is Nothing, CObj(DBNull.Value), v))
+                    Dim p = cmd.Parameters.AddWithValue("p" & i, If(v Is Nothing, CObj(DBNull.Value), v))
+                    ' Text takes the column's type, as SQL Server converts it implicitly.
+                    If TypeOf v Is String Then p.NpgsqlDbType = NpgsqlTypes.NpgsqlDbType.Unknown
                 Next
                 Try
                     Using reader = cmd.ExecuteReader()

@@ -1,21 +1,238 @@
+Imports System.Data
 Imports System.IO
 
-''' <summary>Generate, each in a process of its own: the files, the project and the messages.</summary>
+''' <summary>
+''' Generate, each in a process of its own, on the sample database: the files each layout writes,
+''' the project the Visual Studio stand-in writes, and generated screens built and run.
+''' </summary>
 Public Class GenerateTests
 
     Private Shared Function Files(ByVal folder As String) As String()
         Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray()
     End Function
 
+    Private Shared Function Box(ByVal form As Object, ByVal name As String) As Control
+        Return CType(Screen.Member(form, name), Control)
+    End Function
+
+    Private Shared Function Rows(ByVal form As Object, ByVal name As String) As DataTable
+        Return CType(Screen.Member(form, name), DataTable)
+    End Function
+
+    ''' <summary>Shows the row with that key, as the search does.</summary>
+    Private Shared Sub Find(ByVal form As Object, ByVal key As String)
+        form.GetType().GetMethod("FindRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {key})
+    End Sub
+
+    Private Shared Sub Click(ByVal form As Object, ByVal name As String)
+        CType(Screen.Member(form, name), Button).PerformClick()
+    End Sub
+
     <Fact> Public Sub ClassicMasterEntryScreen()
-        If Screen.Apart("GenerateTests.ClassicMasterEntryScreen") Then Return
-        Dim folder = Screen.Generate(False, "Customer", "", "Classic - Wide")
-        Dim output = Path.Combine(folder, "Customer")
+        If Screen.Outside("GenerateTests.ClassicMasterEntryScreen") Then
+            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+            Screen.RunGenerated("GenerateTests.ClassicScreenFindsAddsSavesDeletes", Screen.Build(Path.Combine(Screen.Output("CustomerClassic-Wide"), "Customer")))
+            Return
+        End If
+        Dim output = Path.Combine(Screen.Generate(False, "Customer", "", "Classic - Wide"), "Customer")
         Assert.Contains(Screen.Messages, Function(m) m.StartsWith("VB.Net 2003 + SQL Code successfully generated"))
         Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmCustomer.resx", "frmCustomer.vb", "frmSearchCustomer.resx", "frmSearchCustomer.vb", "modCustomer.vb"}, Files(output))
         Dim project = File.ReadAllText(Path.Combine(output, "MyProject.vbproj"))
         Assert.Contains("<StartupObject>MyProject.frmCustomer</StartupObject>", project)
         Assert.Contains("<Compile Include=""frmSearchCustomer.vb"" />", project)
-        Assert.Contains("<Reference Include=""adodb"">", project)
+        Assert.Contains("<HintPath>..\..\..\..\Program Files\Microsoft.NET\Primary Interop Assemblies\adodb.dll</HintPath>", project)
+        Assert.Contains("""MyProject.vbproj""", File.ReadAllText(Path.Combine(output, "MyProject.sln")))
+        ' The display column chosen in frmDisplayColumn shows in the search form.
+        Assert.Contains("[Category].[CategoryName]", File.ReadAllText(Path.Combine(output, "frmSearchCustomer.vb")))
+        ' Wide: every box as wide as the others.
+        Assert.Contains("txtCity.SetBounds(150, 62, 250, 20)", File.ReadAllText(Path.Combine(output, "frmCustomer.vb")))
+        Assert.False(lorbetor.StoredProc)
     End Sub
+
+    Public Sub ClassicScreenFindsAddsSavesDeletes()
+        Dim f = Screen.Generated("frmCustomer")
+        Assert.Equal(2, Rows(f, "Rows").Rows.Count)
+        Find(f, "1")
+        Assert.Equal("Ada Stores", Box(f, "txtName").Text)
+        Assert.Equal("Retail", Box(f, "cmbCategoryID").Text)
+        Dim search = f.GetType().Assembly.GetType("MyProject.frmSearchCustomer")
+        Screen.Answers(search) = Sub(d)
+                                     CType(Screen.Member(d, "grdSearch"), DataGrid).CurrentRowIndex = 1
+                                     Click(d, "btnOK")
+                                 End Sub
+        Click(f, "btnSearch")
+        Assert.Equal("Bolt Trading", Box(f, "txtName").Text)
+        Click(f, "btnNew")
+        Box(f, "txtName").Text = "Cyd Ltd"
+        Box(f, "txtSince").Text = "2024-02-29 10:30:00"
+        Box(f, "txtCategoryID").Text = "2"
+        Click(f, "btnSave")
+        Assert.Equal(3, Rows(f, "Rows").Rows.Count)
+        Assert.Equal("Cyd Ltd", Box(f, "txtName").Text)
+        Assert.Equal("2024-02-29 10:30:00", Box(f, "txtSince").Text)
+        Assert.NotEqual("", Box(f, "txtCustomerID").Text)
+        Box(f, "txtCity").Text = "Ripon"
+        Click(f, "btnSave")
+        Assert.Equal("Ripon", Box(f, "txtCity").Text)
+        Click(f, "btnDelete")
+        Assert.Equal(2, Rows(f, "Rows").Rows.Count)
+    End Sub
+
+    <Fact> Public Sub MasterLayoutsWriteTheFilesTheCallerAdds()
+        If Screen.Apart("GenerateTests.MasterLayoutsWriteTheFilesTheCallerAdds") Then Return
+        Dim delux = Path.Combine(Screen.Generate(False, "Customer", "", "Delux - Trim"), "Customer")
+        Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmCustomer.resx", "frmCustomer.vb", "modCustomer.vb"}, Files(delux))
+        Dim code = File.ReadAllText(Path.Combine(delux, "frmCustomer.vb"))
+        Assert.Contains("FindRow(txtFind.Text)", code)
+        ' Trim: a box as wide as its field.
+        Assert.Contains("txtCity.SetBounds(150, 62, 215, 20)", code)
+        Dim spirit = Path.Combine(Screen.Generate(False, "Customer", "", "Spirit - Wide"), "Customer")
+        Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmCustomer.resx", "frmCustomer.vb", "frmSearchCustomer.resx", "frmSearchCustomer.vb", "modCustomer.vb"}, Files(spirit))
+        Assert.Contains("Me.BackColor = Color.Lavender", File.ReadAllText(Path.Combine(spirit, "frmCustomer.vb")))
+    End Sub
+
+    <Fact> Public Sub GridEntryScreen()
+        If Screen.Outside("GenerateTests.GridEntryScreen") Then
+            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+            Screen.RunGenerated("GenerateTests.GridScreenSavesByFlags", Screen.Build(Path.Combine(Screen.Output("CategoryZenveRenGrid"), "Category")))
+            Return
+        End If
+        Dim output = Path.Combine(Screen.Generate(False, "Category", "", "ZenveRen Grid"), "Category")
+        Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmCategory.resx", "frmCategory.vb", "modCategory.vb"}, Files(output))
+    End Sub
+
+    Public Sub GridScreenSavesByFlags()
+        Dim f = Screen.Generated("frmCategory")
+        Dim table = Rows(f, "Rows")
+        Assert.Equal(2, table.Rows.Count)
+        Dim row = table.NewRow()
+        row("CategoryID") = "3"
+        row("CategoryName") = "Export"
+        table.Rows.Add(row)
+        table.Select("CategoryID = '1'")(0)("CategoryName") = "Shops"
+        Click(f, "btnSave")
+        table = Rows(f, "Rows")
+        Assert.Equal({"Export", "Shops", "Wholesale"}, Names(Rows(f, "Rows"), "CategoryName"))
+        Dim added = Rows(f, "Rows").Select("CategoryID = '3'")(0)
+        added("delYN") = True
+        Rows(f, "Rows").Select("CategoryID = '1'")(0)("CategoryName") = "Retail"
+        Click(f, "btnSave")
+        Assert.Equal({"Retail", "Wholesale"}, Names(Rows(f, "Rows"), "CategoryName"))
+    End Sub
+
+    <Fact> Public Sub MasterDetailEntryScreen()
+        If Screen.Outside("GenerateTests.MasterDetailEntryScreen") Then
+            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+            Screen.RunGenerated("GenerateTests.MasterDetailScreenSavesDetailRows", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersSpirit-Trim"), "CustomerOrders")))
+            Return
+        End If
+        Dim output = Path.Combine(Screen.Generate(False, "Customer", "Orders", "Spirit - Trim"), "CustomerOrders")
+        Assert.Equal({"DataGridComboBox.vb", "DataGridDatePicker.vb", "MyProject.sln", "MyProject.vbproj", "frmCustomerOrders.resx", "frmCustomerOrders.vb", "frmSearchCustomer.resx", "frmSearchCustomer.vb", "modCustomerOrders.vb"}, Files(output))
+        Dim project = File.ReadAllText(Path.Combine(output, "MyProject.vbproj"))
+        Assert.Contains("<StartupObject>MyProject.frmCustomerOrders</StartupObject>", project)
+        Assert.Contains("<Compile Include=""DataGridDatePicker.vb"" />", project)
+        ' The detail's foreign key shows the display column chosen in frmDisplayColumnMD.
+        Assert.Contains("New ZenveRen.DataGridComboBoxColumn(RunSql(""SELECT [CategoryID], [CategoryName] FROM [Category]""", File.ReadAllText(Path.Combine(output, "frmCustomerOrders.vb")))
+        Assert.Equal("CustomerID", lorbetor.matchSeekField)
+        ' Delux writes no search form; Classic does.
+        Assert.Equal(7, Files(Path.Combine(Screen.Generate(False, "Customer", "Orders", "Delux - Wide"), "CustomerOrders")).Length)
+        Assert.Contains("frmSearchCustomer.vb", Files(Path.Combine(Screen.Generate(False, "Customer", "Orders", "Classic - Trim"), "CustomerOrders")))
+    End Sub
+
+    Public Sub MasterDetailScreenSavesDetailRows()
+        Dim f = Screen.Generated("frmCustomerOrders")
+        Find(f, "1")
+        Assert.Equal("Ada Stores", Box(f, "txtName").Text)
+        Dim details = Rows(f, "Details")
+        Assert.Equal({"120.00", "75.25"}, Names(details, "Amount"))
+        Dim row = details.NewRow()
+        row("Order Date") = "2024-06-01 00:00:00"
+        row("Amount") = "9.50"
+        details.Rows.Add(row)
+        details.Rows(0)("Note") = "changed"
+        Click(f, "btnSave")
+        details = Rows(f, "Details")
+        Assert.Equal({"120.00", "75.25", "9.50"}, Names(details, "Amount"))
+        Assert.Contains("changed", Names(details, "Note"))
+        details.Select("Amount = '9.50'")(0)("delYN") = True
+        Click(f, "btnSave")
+        Assert.Equal({"120.00", "75.25"}, Names(Rows(f, "Details"), "Amount"))
+        Find(f, "2")
+        Assert.Equal({"3000.00"}, Names(Rows(f, "Details"), "Amount"))
+    End Sub
+
+    <Fact> Public Sub ViewScreens()
+        If Screen.Outside("GenerateTests.ViewScreens") Then
+            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+            Screen.RunGenerated("GenerateTests.StandardViewShowsDetailRows", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersStandard"), "CustomerOrders")))
+            Screen.RunGenerated("GenerateTests.SuperViewNestsDetailRows", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersSuper"), "CustomerOrders")))
+            Return
+        End If
+        Dim master = Path.Combine(Screen.Generate(True, "CustomerList", "", "Standard"), "CustomerList")
+        Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmVwCustomerList.resx", "frmVwCustomerList.vb"}, Files(master))
+        Assert.Contains("<StartupObject>MyProject.frmVwCustomerList</StartupObject>", File.ReadAllText(Path.Combine(master, "MyProject.vbproj")))
+        For Each kind In {"Standard", "Super"}
+            Dim output = Path.Combine(Screen.Generate(True, "Customer", "Orders", kind), "CustomerOrders")
+            Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmVwCustomerOrders.resx", "frmVwCustomerOrders.vb"}, Files(output))
+        Next
+    End Sub
+
+    Public Sub StandardViewShowsDetailRows()
+        Dim f = Screen.Generated("frmVwCustomerOrders")
+        Dim master = Rows(f, "Rows")
+        Assert.Equal({"Ada Stores", "Bolt Trading"}, Names(master, "Name"))
+        CType(Screen.Member(f, "grdMaster"), DataGrid).CurrentRowIndex = master.Rows.IndexOf(master.Select("Name = 'Ada Stores'")(0))
+        Dim details = CType(CType(Screen.Member(f, "grdDetail"), DataGrid).DataSource, DataTable)
+        Assert.Equal({"120.00", "75.25"}, Names(details, "Amount"))
+        Assert.Equal({"Retail", "Retail"}, Names(details, "CategoryName"))
+    End Sub
+
+    Public Sub SuperViewNestsDetailRows()
+        Dim f = Screen.Generated("frmVwCustomerOrders")
+        Dim master = Rows(f, "Rows")
+        Assert.Equal(2, master.Rows.Count)
+        Assert.Equal(2, master.Select("Name = 'Ada Stores'")(0).GetChildRows("Orders").Length)
+        Assert.Equal(1, master.Select("Name = 'Bolt Trading'")(0).GetChildRows("Orders").Length)
+    End Sub
+
+    <Fact> Public Sub StoredProcedureScreensCallProcedures()
+        If Screen.Apart("GenerateTests.StoredProcedureScreensCallProcedures") Then Return
+        Dim output = Path.Combine(Screen.Generate(False, "Customer", "Orders", "Classic - Wide", procedure:=True), "CustomerOrders")
+        Assert.True(lorbetor.StoredProc)
+        Dim code = File.ReadAllText(Path.Combine(output, "frmCustomerOrders.vb"))
+        Assert.Contains("RunSql(""usp_Customer_Insert"", True, New String() {}, txtName.Text, txtCity.Text, txtSince.Text, txtCredit.Text, txtCategoryID.Text)", code)
+        Assert.Contains("RunSql(""usp_Customer_Update"", True, New String() {}, txtCustomerID.Text, txtName.Text", code)
+        Assert.Contains("RunSql(""usp_Orders_Delete"", True, New String() {}, row(""OrderID"", DataRowVersion.Original))", code)
+        Assert.DoesNotContain("INSERT INTO", code)
+        Dim script = File.ReadAllText(Path.Combine(output, "uspCustomer.sql"))
+        Assert.Contains("CREATE PROCEDURE [dbo].[usp_Customer_Insert] @Name varchar(50), @City varchar(30), @Since datetime, @Credit decimal(38, 10), @CategoryID int", script)
+        Assert.Contains("UPDATE [Customer] SET [Name] = @Name, [City] = @City, [Since] = @Since, [Credit] = @Credit, [CategoryID] = @CategoryID WHERE [CustomerID] = @CustomerID", script)
+        Assert.Contains("DELETE FROM [Orders] WHERE [OrderID] = @OrderID", File.ReadAllText(Path.Combine(output, "uspOrders.sql")))
+    End Sub
+
+    <Fact> Public Sub GenerateRefusesMissingPathAndExistingFolder()
+        If Screen.Apart("GenerateTests.GenerateRefusesMissingPathAndExistingFolder") Then Return
+        Dim folder = Screen.Generate(False, "Category", "", "Classic - Wide")
+        Dim f = Screen.Home()
+        Screen.Messages.Clear()
+        f.txtPath.Text = Path.Combine(folder, "no-such-folder")
+        f.btnGenerate.Enabled = True
+        f.btnGenerate.PerformClick()
+        Assert.Equal({"Path does not exists"}, Screen.Messages)
+        Screen.Messages.Clear()
+        Screen.Generate(False, "Category", "", "Classic - Wide")
+        Dim again = Screen.Connected()
+        again.rbMaster.Checked = True
+        again.cmbMaster.SelectedItem = "Category"
+        again.cmbLayout.SelectedItem = "Classic - Wide"
+        again.txtPath.Text = folder
+        Screen.Messages.Clear()
+        Directory.CreateDirectory(Path.Combine(folder, "Category"))
+        again.btnGenerate.PerformClick()
+        Assert.Contains(Screen.Messages, Function(m) m.StartsWith("This Folder already contains a folder named 'Category'."))
+    End Sub
+
+    Private Shared Function Names(ByVal table As DataTable, ByVal column As String) As String()
+        Return table.Rows.Cast(Of DataRow)().Select(Function(r) r(column).ToString()).OrderBy(Function(n) n, StringComparer.Ordinal).ToArray()
+    End Function
 End Class

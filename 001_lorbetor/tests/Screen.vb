@@ -23,19 +23,20 @@ Public Class Screen
         Dim test = GetType(Screen).Assembly.GetType("lorbetor.Tests." & parts(0))
         Try
             test.GetMethod(parts(1)).Invoke(Activator.CreateInstance(test), Nothing)
+            Return 0
         Catch ex As TargetInvocationException
             Console.WriteLine(ex.InnerException.ToString())
             Return 1
-        End Try
-        ' Closed dialogs stay owned by the home form; disposed here, not by the finalizer at exit,
-        ' where Mono's Form.Dispose lays out the owner with its fonts already finalized.
-        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-            For Each owned In f.OwnedForms
-                owned.Dispose()
+        Finally
+            ' Closed dialogs stay owned by their forms; disposed here, not by the finalizer at
+            ' exit, where Mono's Form.Dispose lays out the owner with its fonts already finalized.
+            For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                For Each owned In f.OwnedForms
+                    owned.Dispose()
+                Next
+                f.Dispose()
             Next
-            f.Dispose()
-        Next
-        Return 0
+        End Try
     End Function
 
     ''' <summary>In the test runner: runs the calling test in its own process and returns True,
@@ -104,11 +105,12 @@ Public Class Screen
     End Function
 
     ''' <summary>
-    ''' Generates code as a user does: mode, tables (all their fields), layout and a new output
+    ''' Generates code as a user does: mode, tables (all their fields), layout and a fresh output
     ''' folder; a foreign key's display column is CategoryName. Returns the output folder.
     ''' </summary>
     Public Shared Function Generate(ByVal view As Boolean, ByVal master As String, ByVal detail As String, ByVal layout As String, Optional ByVal procedure As Boolean = False) As String
-        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "zenveren-" & Guid.NewGuid().ToString("N"))
+        Dim folder = Output(master & detail & layout.Replace(" ", ""))
+        If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         IO.Directory.CreateDirectory(folder)
         Dim f = Connected()
         f.rbView.Checked = view
@@ -136,4 +138,52 @@ Public Class Screen
         f.btnGenerate.PerformClick()
         Return folder
     End Function
+
+    ''' <summary>
+    ''' The output folder for a generation named name, four folders below a root that holds the
+    ''' ADODB stand-in where the generated project's reference points
+    ''' (..\..\..\..\Program Files\Microsoft.NET\Primary Interop Assemblies\adodb.dll).
+    ''' </summary>
+    Public Shared Function Output(ByVal name As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "zenveren-gen", name, "x", "y")
+    End Function
+
+    ''' <summary>Builds a generated project the way its .sln would; returns its exe.</summary>
+    Public Shared Function Build(ByVal project As String) As String
+        Dim assemblies = IO.Path.Combine(IO.Path.GetTempPath(), "zenveren-gen", "Program Files", "Microsoft.NET", "Primary Interop Assemblies")
+        IO.Directory.CreateDirectory(assemblies)
+        For Each dll In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/ADODB/bin/Debug/net48"), "*.dll")
+            Dim name = IO.Path.GetFileName(dll)
+            IO.File.Copy(dll, IO.Path.Combine(assemblies, If(name = "ADODB.dll", "adodb.dll", name)), True)
+        Next
+        Dim info As New ProcessStartInfo("dotnet", "build MyProject.vbproj") With {.WorkingDirectory = project, .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(info)
+            Dim log = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Assert.True(p.ExitCode = 0, log)
+        End Using
+        Return IO.Path.Combine(project, "bin", "Debug", "net48", "MyProject.exe")
+    End Function
+
+    ''' <summary>In a test's own process: opens form of the generated exe named by GENERATED.</summary>
+    Public Shared Function Generated(ByVal form As String) As Form
+        Dim screen = CType(Activator.CreateInstance(Reflection.Assembly.LoadFrom(Environment.GetEnvironmentVariable("GENERATED")).GetType("MyProject." & form)), Form)
+        screen.Show()
+        Application.DoEvents()
+        Return screen
+    End Function
+
+    ''' <summary>A member (control or field) of a generated form.</summary>
+    Public Shared Function Member(ByVal form As Object, ByVal name As String) As Object
+        Dim flags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim p = form.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(form)
+        Return form.GetType().GetField(name, flags).GetValue(form)
+    End Function
+
+    ''' <summary>Runs test in its own process with the generated exe; fails with its output unless it passed.</summary>
+    Public Shared Sub RunGenerated(ByVal test As String, ByVal exe As String)
+        Outside(test, New Dictionary(Of String, String) From {{"GENERATED", exe}})
+        Assert.True(LastExitCode = 0, LastOutput)
+    End Sub
 End Class

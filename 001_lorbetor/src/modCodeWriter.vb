@@ -238,6 +238,39 @@ Module modCodeWriter
         Return "RunSql(!@#DELETE FROM " & tableB & " WHERE !@# & " & keyWhere & ", False, New String() {})"
     End Function
 
+    ''' <summary>
+    ''' The query of the master table's search and view grids, in arrDisp's order: each checked
+    ''' column, shown through its display column when it has one, then the extra display columns
+    ''' chosen in frmDisplayColumn for it (a column name shown once), over strSearch1's tables.
+    ''' names gets the code of the column names.
+    ''' </summary>
+    Public Function DisplayQuery(ByRef names As String) As String
+        Dim list, name, column As String
+        Dim seen As New ArrayList
+        list = "" : names = ""
+        For d As Integer = 0 To arrDisp.GetUpperBound(1)
+            If arrDisp(4, d) = "Yes" Then
+                If arrDisp(12, d) >= 1000 Then
+                    name = arrDisp(0, d)
+                    column = "[" & arrTable(7, Int(arrDisp(13, d))) & "].[" & name & "]"
+                ElseIf arrDisp(11, d) <> "" And arrDisp(11, d) <> arrDisp(0, d) Then
+                    name = arrDisp(11, d)
+                    column = "[" & arrDisp(7, d) & "].[" & name & "]"
+                Else
+                    name = arrDisp(0, d)
+                    column = strTableB & "." & arrDisp(9, d)
+                End If
+                If Not seen.Contains(name) Then
+                    seen.Add(name)
+                    list = list & ", " & column
+                    names = names & ", !@#" & name & "!@#"
+                End If
+            End If
+        Next
+        names = "New String() {" & Mid(names, 3) & "}"
+        Return "Select " & Mid(list, 3) & strSearch1
+    End Function
+
     ''' <summary>The column names of a query's rows: each checked column, or its display column.</summary>
     Public Function ColumnNames(ByVal arr As Object, ByVal count As Integer, ByVal shown As Boolean) As String
         Dim text As String = ""

@@ -375,7 +375,7 @@ Module modEntryScreens
         CloseCode()
     End Sub
 
-    ''' <summary>The search form of the master table: strSearch's rows; OK hands back the key.</summary>
+    ''' <summary>The search form of the master table, with the display columns; OK hands back the key.</summary>
     Public Sub frmSearch()
         Dim form As String = "frmSearch" & strTableU
         Dim key As Integer = KeyColumn(arrTable, limit, seekField(0))
@@ -396,7 +396,9 @@ Module modEntryScreens
         WriteButton("OK", "OK", 498, 320)
         WriteButton("Cancel", "Cancel", 576, 320)
         Emit("        Me.ClientSize = New Size(660, 354)")
-        Emit("        Rows = RunSql(!@#" & strSearch & "!@#, False, " & ColumnNames(arrTable, limit, True) & ")")
+        Dim names As String
+        Dim query As String = DisplayQuery(names)
+        Emit("        Rows = RunSql(!@#" & query & "!@#, False, " & names & ")")
         Emit("        grdSearch.DataSource = Rows")
         Emit("    End Sub")
         Emit("")

@@ -1,6 +1,6 @@
 ''' <summary>
-''' The view screens Generate writes: read-only grids of strSearch (the master table, with the
-''' chosen display columns) and, for master-detail, of strSearchDet limited to the current master
+''' The view screens Generate writes: read-only grids of the master table (with the chosen
+''' display columns) and, for master-detail, of strSearchDet limited to the current master
 ''' row. Standard shows the detail rows in a grid of their own; Super nests them under each master
 ''' row of one grid. A view form carries its own data access, as no module goes with it.
 ''' </summary>
@@ -43,7 +43,9 @@ Module modViewScreens
         Emit("        Me.Text = !@#" & strTable & "!@#")
         Emit("        grdMaster.ReadOnly = True")
         Emit("        Controls.Add(grdMaster)")
-        Emit("        Rows = RunSql(!@#" & strSearch & "!@#, False, " & ColumnNames(arrTable, limit, True) & ")")
+        Dim names As String
+        Dim query As String = DisplayQuery(names)
+        Emit("        Rows = RunSql(!@#" & query & "!@#, False, " & names & ")")
         Select Case detail
             Case ""
                 Emit("        grdMaster.SetBounds(10, 10, 840, 400)")

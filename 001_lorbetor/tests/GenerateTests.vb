@@ -42,8 +42,8 @@ Public Class GenerateTests
         Assert.Contains("<Compile Include=""frmSearchCustomer.vb"" />", project)
         Assert.Contains("<HintPath>..\..\..\..\Program Files\Microsoft.NET\Primary Interop Assemblies\adodb.dll</HintPath>", project)
         Assert.Contains("""MyProject.vbproj""", File.ReadAllText(Path.Combine(output, "MyProject.sln")))
-        ' The display column chosen in frmDisplayColumn shows in the search form.
-        Assert.Contains("[Category].[CategoryName]", File.ReadAllText(Path.Combine(output, "frmSearchCustomer.vb")))
+        ' The display column and the extra one chosen in frmDisplayColumn show in the search form.
+        Assert.Contains("[Category].[CategoryName], [Category].[Code] From [Customer], [Category] WHERE", File.ReadAllText(Path.Combine(output, "frmSearchCustomer.vb")))
         ' Wide: every box as wide as the others.
         Assert.Contains("txtCity.SetBounds(150, 62, 250, 20)", File.ReadAllText(Path.Combine(output, "frmCustomer.vb")))
         Assert.False(lorbetor.StoredProc)
@@ -56,12 +56,15 @@ Public Class GenerateTests
         Assert.Equal("Ada Stores", Box(f, "txtName").Text)
         Assert.Equal("Retail", Box(f, "cmbCategoryID").Text)
         Dim search = f.GetType().Assembly.GetType("MyProject.frmSearchCustomer")
+        Dim found As DataTable = Nothing
         Screen.Answers(search) = Sub(d)
-                                     CType(Screen.Member(d, "grdSearch"), DataGrid).CurrentRowIndex = 1
+                                     found = Rows(d, "Rows")
+                                     CType(Screen.Member(d, "grdSearch"), DataGrid).CurrentRowIndex = found.Rows.IndexOf(found.Select("Code = 'WHO'")(0))
                                      Click(d, "btnOK")
                                  End Sub
         Click(f, "btnSearch")
         Assert.Equal("Bolt Trading", Box(f, "txtName").Text)
+        Assert.Equal({"Retail", "Wholesale"}, Names(found, "CategoryName"))
         Click(f, "btnNew")
         Box(f, "txtName").Text = "Cyd Ltd"
         Box(f, "txtSince").Text = "2024-02-29 10:30:00"

@@ -106,7 +106,8 @@ Public Class Screen
 
     ''' <summary>
     ''' Generates code as a user does: mode, tables (all their fields), layout and a fresh output
-    ''' folder; a foreign key's display column is CategoryName. Returns the output folder.
+    ''' folder; a foreign key's display column is CategoryName, and Code an extra one. Returns the
+    ''' output folder.
     ''' </summary>
     Public Shared Function Generate(ByVal view As Boolean, ByVal master As String, ByVal detail As String, ByVal layout As String, Optional ByVal procedure As Boolean = False) As String
         Dim folder = Output(master & detail & layout.Replace(" ", ""))
@@ -128,6 +129,7 @@ Public Class Screen
         Answers(GetType(lorbetor.frmDisplayColumn)) = Sub(d)
                                                           Dim dialog = CType(d, lorbetor.frmDisplayColumn)
                                                           dialog.cmbDisplayColumn.SelectedItem = "CategoryName"
+                                                          dialog.clbDisplayColumn.SetItemChecked(dialog.clbDisplayColumn.Items.IndexOf("Code"), True)
                                                           dialog.btnOK.PerformClick()
                                                       End Sub
         Answers(GetType(lorbetor.frmDisplayColumnMD)) = Sub(d)

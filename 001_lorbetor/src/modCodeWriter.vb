@@ -106,12 +106,12 @@ Module modCodeWriter
         Return list
     End Function
 
-    ''' <summary>Position of the column whose bracketed name is key, else the first checked one.</summary>
+    ''' <summary>Position of the checked column whose bracketed name is key (seekField(0)).</summary>
     Public Function KeyColumn(ByVal arr As Object, ByVal count As Integer, ByVal key As String) As Integer
         For z As Integer = 0 To count - 1
             If arr(4, z) = "Yes" And arr(9, z) = key Then Return z
         Next
-        Return Checked(arr, count)(0)
+        Return -1
     End Function
 
     ''' <summary>A foreign key shown through another column of its table (the display column chosen).</summary>

@@ -235,6 +235,23 @@ Public Class GenerateTests
         Assert.Contains(Screen.Messages, Function(m) m.StartsWith("This Folder already contains a folder named 'Category'."))
     End Sub
 
+    <Fact> Public Sub DetailWithoutKeyIsKeyedOnItsFirstCheckedColumn()
+        If Screen.Apart("GenerateTests.DetailWithoutKeyIsKeyedOnItsFirstCheckedColumn") Then Return
+        Dim f = Screen.Connected()
+        f.rbDetail.Checked = True
+        f.cmbMaster.SelectedItem = "Customer"
+        f.btnSelectAllM.PerformClick()
+        f.cmbDetail.SelectedItem = "OrderNote"
+        Assert.Equal({"CustomerID"}, f.chkDetail.CheckedItems.Cast(Of String)())
+        f.cmbLayout.SelectedItem = "Classic - Wide"
+        Screen.AnswerDisplayColumns()
+        f.txtPath.Text = Screen.Output("CustomerOrderNote")
+        If Directory.Exists(f.txtPath.Text) Then Directory.Delete(f.txtPath.Text, True)
+        Directory.CreateDirectory(f.txtPath.Text)
+        f.btnGenerate.PerformClick()
+        Assert.Contains("DELETE FROM [OrderNote] WHERE "" & ""[CustomerID] = ?"", False, New String() {}, row(""CustomerID"", DataRowVersion.Original))", File.ReadAllText(Path.Combine(f.txtPath.Text, "CustomerOrderNote", "frmCustomerOrderNote.vb")))
+    End Sub
+
     Private Shared Function Names(ByVal table As DataTable, ByVal column As String) As String()
         Return table.Rows.Cast(Of DataRow)().Select(Function(r) r(column).ToString()).OrderBy(Function(n) n, StringComparer.Ordinal).ToArray()
     End Function

@@ -51,9 +51,9 @@ Public Class HomeTests
     <Fact> Public Sub DatabaseStepListsTablesAndViews()
         If Screen.Apart("HomeTests.DatabaseStepListsTablesAndViews") Then Return
         Dim f = Screen.Connected()
-        Assert.Equal({"Category", "Customer", "Orders", "Tariff"}, Names(f.cmbMaster.Items))
+        Assert.Equal({"Category", "Customer", "OrderNote", "Orders", "Tariff"}, Names(f.cmbMaster.Items))
         f.rbView.Checked = True
-        Assert.Equal({"Category", "Customer", "CustomerList", "Orders", "Tariff"}, Names(f.cmbMaster.Items))
+        Assert.Equal({"Category", "Customer", "CustomerList", "OrderNote", "Orders", "Tariff"}, Names(f.cmbMaster.Items))
     End Sub
 
     <Fact> Public Sub MasterTableListsFieldsWithTypesAndKeys()
@@ -79,7 +79,7 @@ Public Class HomeTests
         Dim f = Screen.Connected()
         f.rbDetail.Checked = True
         f.cmbMaster.SelectedItem = "Customer"
-        Assert.Equal({"Orders"}, Names(f.cmbDetail.Items))
+        Assert.Equal({"OrderNote", "Orders"}, Names(f.cmbDetail.Items))
         Assert.True(f.cmbDetail.Enabled)
         f.cmbDetail.SelectedItem = "Orders"
         Assert.Equal({"OrderID", "CustomerID", "Order Date", "Amount", "CategoryID", "Note"}, Names(f.chkDetail.Items))

@@ -56,7 +56,10 @@ Public Class Screen
         Using p = Process.Start(info)
             Dim output = p.StandardOutput.ReadToEndAsync()
             Dim errors = p.StandardError.ReadToEndAsync()
-            If Not p.WaitForExit(120000) Then p.Kill()
+            If Not p.WaitForExit(120000) Then
+                p.Kill()
+                p.WaitForExit()
+            End If
             LastOutput = output.Result & errors.Result
             LastExitCode = p.ExitCode
         End Using
@@ -126,6 +129,13 @@ Public Class Screen
         End If
         f.cmbLayout.SelectedItem = layout
         f.txtPath.Text = folder
+        AnswerDisplayColumns()
+        f.btnGenerate.PerformClick()
+        Return folder
+    End Function
+
+    ''' <summary>The foreign-key dialogs: display column CategoryName, and Code an extra one.</summary>
+    Public Shared Sub AnswerDisplayColumns()
         Answers(GetType(lorbetor.frmDisplayColumn)) = Sub(d)
                                                           Dim dialog = CType(d, lorbetor.frmDisplayColumn)
                                                           dialog.cmbDisplayColumn.SelectedItem = "CategoryName"
@@ -137,9 +147,7 @@ Public Class Screen
                                                             dialog.cmbDisplayColumn.SelectedItem = "CategoryName"
                                                             dialog.btnOK.PerformClick()
                                                         End Sub
-        f.btnGenerate.PerformClick()
-        Return folder
-    End Function
+    End Sub
 
     ''' <summary>
     ''' The output folder for a generation named name, four folders below a root that holds the

@@ -1,6 +1,6 @@
 -- The sample database for the README's start and the tests: a lookup table, a master table with
--- an identity key, a detail table with foreign keys to both, a table with a two-column key and a
--- view.
+-- an identity key, a detail table with foreign keys to both, a detail table with no key, a table
+-- with a two-column key and a view.
 CREATE TABLE "Category" (
     "CategoryID" int PRIMARY KEY,
     "CategoryName" varchar(30) NOT NULL,
@@ -21,6 +21,11 @@ CREATE TABLE "Orders" (
     "Amount" numeric(10, 2),
     "CategoryID" int REFERENCES "Category",
     "Note" text
+);
+CREATE TABLE "OrderNote" (
+    "Line" int,
+    "CustomerID" int REFERENCES "Customer",
+    "Remark" varchar(80)
 );
 CREATE TABLE "Tariff" (
     "CategoryID" int REFERENCES "Category",

@@ -29,8 +29,7 @@ Public Class GenerateTests
     End Sub
 
     <Fact> Public Sub ClassicMasterEntryScreen()
-        If Screen.Outside("GenerateTests.ClassicMasterEntryScreen") Then
-            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+        If Screen.Apart("GenerateTests.ClassicMasterEntryScreen") Then
             Screen.RunGenerated("GenerateTests.ClassicScreenFindsAddsSavesDeletes", Screen.Build(Path.Combine(Screen.Output("CustomerClassic-Wide"), "Customer")))
             Return
         End If
@@ -95,8 +94,7 @@ Public Class GenerateTests
     End Sub
 
     <Fact> Public Sub GridEntryScreen()
-        If Screen.Outside("GenerateTests.GridEntryScreen") Then
-            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+        If Screen.Apart("GenerateTests.GridEntryScreen") Then
             Screen.RunGenerated("GenerateTests.GridScreenSavesByFlags", Screen.Build(Path.Combine(Screen.Output("CategoryZenveRenGrid"), "Category")))
             Return
         End If
@@ -124,8 +122,7 @@ Public Class GenerateTests
     End Sub
 
     <Fact> Public Sub MasterDetailEntryScreen()
-        If Screen.Outside("GenerateTests.MasterDetailEntryScreen") Then
-            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+        If Screen.Apart("GenerateTests.MasterDetailEntryScreen") Then
             Screen.RunGenerated("GenerateTests.MasterDetailScreenSavesDetailRows", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersSpirit-Trim"), "CustomerOrders")))
             Return
         End If
@@ -165,8 +162,7 @@ Public Class GenerateTests
     End Sub
 
     <Fact> Public Sub ViewScreens()
-        If Screen.Outside("GenerateTests.ViewScreens") Then
-            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
+        If Screen.Apart("GenerateTests.ViewScreens") Then
             Screen.RunGenerated("GenerateTests.StandardViewShowsDetailRows", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersStandard"), "CustomerOrders")))
             Screen.RunGenerated("GenerateTests.SuperViewNestsDetailRows", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersSuper"), "CustomerOrders")))
             Return

@@ -70,8 +70,8 @@ Public Class Screen
     Public Shared LastExitCode As Integer
 
     ''' <summary>Runs the test in its own process and fails with that process's output unless it passed.</summary>
-    Public Shared Function Apart(ByVal test As String) As Boolean
-        If Not Outside(test) Then Return False
+    Public Shared Function Apart(ByVal test As String, Optional ByVal env As Dictionary(Of String, String) = Nothing) As Boolean
+        If Not Outside(test, env) Then Return False
         Assert.True(LastExitCode = 0, LastOutput)
         Return True
     End Function
@@ -193,7 +193,6 @@ Public Class Screen
 
     ''' <summary>Runs test in its own process with the generated exe; fails with its output unless it passed.</summary>
     Public Shared Sub RunGenerated(ByVal test As String, ByVal exe As String)
-        Outside(test, New Dictionary(Of String, String) From {{"GENERATED", exe}})
-        Assert.True(LastExitCode = 0, LastOutput)
+        Apart(test, New Dictionary(Of String, String) From {{"GENERATED", exe}})
     End Sub
 End Class

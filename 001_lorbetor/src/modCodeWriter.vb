@@ -148,10 +148,14 @@ Module modCodeWriter
         Return "RunSql(!@#SELECT " & columns & " FROM [" & arr(7, z) & "]!@#, False, New String() {" & names & "})"
     End Function
 
-    ''' <summary>Wide gives every box the same width; Trim sizes it from the field's length.</summary>
+    ''' <summary>
+    ''' Wide gives every box the same width; Trim sizes it from the field's length, a date's from the
+    ''' text RunSql shows for it (a datetime's length is its 8 bytes).
+    ''' </summary>
     Public Function BoxWidth(ByVal arr As Object, ByVal z As Integer, ByVal style As String) As Integer
         If style = "Wide" Then Return 250
         Dim length As Integer = Val(arr(2, z) & "")
+        If arr(1, z) = "datetime" Or arr(1, z) = "smalldatetime" Then length = Len("yyyy-MM-dd HH:mm:ss")
         Return Math.Max(40, Math.Min(250, CalcWidth(StrDup(Math.Max(1, Math.Min(length, 40)), "n")) + 20))
     End Function
 

@@ -66,13 +66,17 @@ Module modEntryScreens
         Emit("        Next")
     End Sub
 
-    ''' <summary>The columns of a grid's query: delYN, the checked columns, insYN, updYN and more.</summary>
+    ''' <summary>
+    ''' The columns of a grid's query: the checked columns, delYN, insYN, updYN and more. The delYN
+    ''' check column comes after the others: Mono's DataGrid commits a check column that is the
+    ''' current cell on a row its view does not hold when a first row is typed into an empty grid.
+    ''' </summary>
     Private Function FlagColumns(ByVal arr As Object, ByVal count As Integer, ByVal more As String) As String
-        Dim columns As String = "New String() {!@#delYN!@#"
+        Dim columns As String = "New String() {"
         For Each z As Integer In Checked(arr, count)
-            columns = columns & ", !@#" & arr(0, z) & "!@#"
+            columns = columns & "!@#" & arr(0, z) & "!@#, "
         Next
-        Return columns & ", !@#insYN!@#, !@#updYN!@#" & more & "}"
+        Return columns & "!@#delYN!@#, !@#insYN!@#, !@#updYN!@#" & more & "}"
     End Function
 
     Private Sub WriteEntryScreen(ByVal layout As String, ByVal style As String)
@@ -114,16 +118,16 @@ Module modEntryScreens
         Emit("        MyBase.New()")
         Emit("        Me.Text = !@#" & strTable & "!@#")
         If layout = "Spirit" Then Emit("        Me.BackColor = Color.Lavender")
-        Dim i, top, x, y, boxX, boxY, width As Integer
+        Dim i, top, x, y, labelY, boxX, boxY, width As Integer
         For Each z As Integer In fields
             Dim box As String = "txt" & arrTable(10, z)
             width = BoxWidth(arrTable, z, style)
             If layout = "Spirit" Then
-                x = 10 + (i Mod 2) * 430 : y = 10 + (i \ 2) * 46 : boxX = x : boxY = y + 18
+                x = 10 + (i Mod 2) * 430 : y = 10 + (i \ 2) * 46 : labelY = y : boxX = x : boxY = y + 18
             Else
-                x = 10 : y = 10 + i * 26 : boxX = 150 : boxY = y
+                x = 10 : y = 10 + i * 26 : labelY = y + 3 : boxX = 150 : boxY = y
             End If
-            Emit("        Controls.Add(New Label With {.Text = !@#" & arrTable(0, z) & "!@#, .Left = " & x & ", .Top = " & y + 3 & ", .Width = 135})")
+            Emit("        Controls.Add(New Label With {.Text = !@#" & arrTable(0, z) & "!@#, .Left = " & x & ", .Top = " & labelY & ", .Width = 135, .Height = 18})")
             Emit("        " & box & ".SetBounds(" & boxX & ", " & boxY & ", " & width & ", 20)")
             Emit("        Controls.Add(" & box & ")")
             If arrTable(5, z) = 1 Then Emit("        " & box & ".ReadOnly = True")
@@ -297,7 +301,7 @@ Module modEntryScreens
             Emit("        " & name & ".Width = " & BoxWidth(arrDetail, z, "Trim"))
             c = c + 1
         Next
-        Emit("        gridStyle.GridColumnStyles.AddRange(New DataGridColumnStyle() {deleteStyle, " & strGrdStyle & "})")
+        Emit("        gridStyle.GridColumnStyles.AddRange(New DataGridColumnStyle() {" & strGrdStyle & ", deleteStyle})")
         Emit("        Return gridStyle")
         Emit("    End Function")
         Emit("")

@@ -121,6 +121,61 @@ Public Class GenerateTests
         Assert.Equal({"Retail", "Wholesale"}, Names(Rows(f, "Rows"), "CategoryName"))
     End Sub
 
+    <Fact> Public Sub EmptyGridsTakeAFirstTypedRow()
+        If Screen.Apart("GenerateTests.EmptyGridsTakeAFirstTypedRow") Then
+            Screen.RunGenerated("GenerateTests.GridScreenTakesAFirstTypedRow", Screen.Build(Path.Combine(Screen.Output("RegionZenveRenGrid"), "Region")))
+            Screen.RunGenerated("GenerateTests.NewMasterTakesAFirstTypedDetailRow", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersDelux-Wide"), "CustomerOrders")))
+            Return
+        End If
+        Screen.Generate(False, "Region", "", "ZenveRen Grid")
+        Screen.Generate(False, "Customer", "Orders", "Delux - Wide")
+    End Sub
+
+    ''' <summary>Clicks the cell of the grid's first row in that column and types text, as a user does.</summary>
+    Private Shared Sub Type(ByVal grid As DataGrid, ByVal column As Integer, ByVal text As String)
+        grid.Focus()
+        grid.CurrentCell = New DataGridCell(0, column)
+        Application.DoEvents()
+        SendKeys.SendWait(text)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks Save, leaving the grid as a click on it does.</summary>
+    Private Shared Sub Save(ByVal form As Object)
+        CType(Screen.Member(form, "btnSave"), Button).Focus()
+        Application.DoEvents()
+        Click(form, "btnSave")
+    End Sub
+
+    Public Sub GridScreenTakesAFirstTypedRow()
+        Dim f = Screen.Generated("frmRegion")
+        Dim grid = CType(Screen.Member(f, "grdRows"), DataGrid)
+        Type(grid, 1, "North")
+        Type(grid, 0, "7")
+        Type(grid, 1, "")
+        Save(f)
+        Assert.Equal({"7"}, Names(Rows(f, "Rows"), "RegionID"))
+        Assert.Equal({"North"}, Names(Rows(f, "Rows"), "RegionName"))
+        Rows(f, "Rows").Rows(0)("delYN") = True
+        Click(f, "btnSave")
+    End Sub
+
+    Public Sub NewMasterTakesAFirstTypedDetailRow()
+        Dim f = Screen.Generated("frmCustomerOrders")
+        Click(f, "btnNew")
+        Box(f, "txtName").Text = "Cyd Ltd"
+        Dim grid = CType(Screen.Member(f, "grdDetail"), DataGrid)
+        Type(grid, 3, "9.50")
+        Type(grid, 5, "typed")
+        Save(f)
+        Assert.Equal("Cyd Ltd", Box(f, "txtName").Text)
+        Dim details = Rows(f, "Details")
+        Assert.Equal({"9.50"}, Names(details, "Amount"))
+        Assert.Equal({Box(f, "txtCustomerID").Text}, Names(details, "CustomerID"))
+        Click(f, "btnDelete")
+        Assert.Equal(2, Rows(f, "Rows").Rows.Count)
+    End Sub
+
     <Fact> Public Sub MasterDetailEntryScreen()
         If Screen.Apart("GenerateTests.MasterDetailEntryScreen") Then
             Screen.RunGenerated("GenerateTests.MasterDetailScreenSavesDetailRows", Screen.Build(Path.Combine(Screen.Output("CustomerOrdersSpirit-Trim"), "CustomerOrders")))
@@ -143,6 +198,12 @@ Public Class GenerateTests
         Dim f = Screen.Generated("frmCustomerOrders")
         Find(f, "1")
         Assert.Equal("Ada Stores", Box(f, "txtName").Text)
+        ' Spirit: each label clear of the boxes; Trim: a date box as wide as the date it shows.
+        For Each label In f.Controls.OfType(Of Label)()
+            Assert.DoesNotContain(f.Controls.Cast(Of Control)(), Function(c) Not TypeOf c Is Label AndAlso c.Bounds.IntersectsWith(label.Bounds))
+        Next
+        Dim since = Box(f, "txtSince")
+        Assert.True(TextRenderer.MeasureText(since.Text, since.Font).Width < since.ClientSize.Width, since.Text)
         Dim details = Rows(f, "Details")
         Assert.Equal({"120.00", "75.25"}, Names(details, "Amount"))
         Dim row = details.NewRow()

@@ -51,9 +51,9 @@ Public Class HomeTests
     <Fact> Public Sub DatabaseStepListsTablesAndViews()
         If Screen.Apart("HomeTests.DatabaseStepListsTablesAndViews") Then Return
         Dim f = Screen.Connected()
-        Assert.Equal({"Category", "Customer", "OrderNote", "Orders", "Tariff"}, Names(f.cmbMaster.Items))
+        Assert.Equal({"Category", "Customer", "OrderNote", "Orders", "Region", "Tariff"}, Names(f.cmbMaster.Items))
         f.rbView.Checked = True
-        Assert.Equal({"Category", "Customer", "CustomerList", "OrderNote", "Orders", "Tariff"}, Names(f.cmbMaster.Items))
+        Assert.Equal({"Category", "Customer", "CustomerList", "OrderNote", "Orders", "Region", "Tariff"}, Names(f.cmbMaster.Items))
     End Sub
 
     <Fact> Public Sub MasterTableListsFieldsWithTypesAndKeys()

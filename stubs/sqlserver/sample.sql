@@ -1,6 +1,6 @@
 -- The sample database for the README's start and the tests: a lookup table, a master table with
 -- an identity key, a detail table with foreign keys to both, a detail table with no key, a table
--- with a two-column key and a view.
+-- with a two-column key, an empty table and a view.
 CREATE TABLE "Category" (
     "CategoryID" int PRIMARY KEY,
     "CategoryName" varchar(30) NOT NULL,
@@ -32,6 +32,10 @@ CREATE TABLE "Tariff" (
     "Region" varchar(10),
     "Rate" numeric(5, 2),
     PRIMARY KEY ("CategoryID", "Region")
+);
+CREATE TABLE "Region" (
+    "RegionID" int PRIMARY KEY,
+    "RegionName" varchar(30)
 );
 CREATE VIEW "CustomerList" AS
     SELECT c."CustomerID", c."Name", g."CategoryName"

@@ -11,7 +11,11 @@ if ! pg_lsclusters -h | grep -q .; then
     pg_createcluster "$(ls /usr/lib/postgresql | sort -n | tail -1)" main >/dev/null
 fi
 read -r ver name _ status _ < <(pg_lsclusters -h | head -1)
-[ "$status" = online ] || pg_ctlcluster "$ver" "$name" start
+if [ "$status" != online ]; then
+    # A machine copied while its server ran keeps that server's socket lock; no server holds it now.
+    rm -f /var/run/postgresql/.s.PGSQL.*.lock
+    pg_ctlcluster "$ver" "$name" start
+fi
 # SQL goes in on standard input, so the postgres user needs no access to this folder.
 psql_pg() { su postgres -c "psql -q -v ON_ERROR_STOP=1 -d $1"; }
 me="$(id -un)"

@@ -97,6 +97,7 @@ Partial Public Class frmHome
                                 Dim frm As New frmDisplayColumn
                                 Me.AddOwnedForm(frm)
                                 frm.ShowDialog()
+                                frm.Dispose()
 
                                 arrTable(11, z) = IIf(FKDisplayColumn = String.Empty, FKColumnName, FKDisplayColumn)
                                 FKDisplayColumn = ""
@@ -436,6 +437,7 @@ Partial Public Class frmHome
                                     Dim frmd As New frmDisplayColumnMD
                                     Me.AddOwnedForm(frmd)
                                     frmd.ShowDialog()
+                                    frmd.Dispose()
                                     arrDetail(11, z) = IIf(FKDisplayColumn = String.Empty, FKColumnName, FKDisplayColumn)
                                     FKDisplayColumn = ""
                                     Me.Refresh()

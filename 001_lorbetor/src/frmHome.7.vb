@@ -43,6 +43,9 @@ Partial Public Class frmHome
         Dim p As New frmDirectory
         Me.AddOwnedForm(p)
         p.ShowDialog()
+        p.Dispose()
+        ' Mono raises no Activated when the dialog closes, so the chosen folder is shown here.
+        frmHome_Activated(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -56,6 +59,11 @@ Partial Public Class frmHome
         SaveSetting("ZenveRen", "Settings", "Procedure", Me.rbStoredProc.Checked)
         Cursor = Cursors.Default
 
+        ' Message boxes are owned by this form and never disposed; left to the finalizers that End
+        ' runs after GDI+ is gone, they end the process in a fatal exception.
+        For Each owned As Form In Me.OwnedForms
+            owned.Dispose()
+        Next
         End
     End Sub
 

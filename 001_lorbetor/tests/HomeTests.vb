@@ -125,13 +125,12 @@ Public Class HomeTests
                                                              dialog.btnOK.PerformClick()
                                                          End Sub
         f.btnDirectory.PerformClick()
-        ' The window manager activates the home form again when the dialog closes.
-        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
         Assert.Equal(folder, f.txtPath.Text)
         ' Cancel keeps the folder chosen before.
         Screen.Answers(GetType(lorbetor.frmDirectory)) = Sub(d) CType(d, lorbetor.frmDirectory).btnCancel.PerformClick()
         f.btnDirectory.PerformClick()
         Assert.Equal(folder, lorbetor.txtDirPath)
+        Assert.Equal(folder, f.txtPath.Text)
     End Sub
 
     <Fact> Public Sub MissingInstallFileStopsTheStart()
@@ -169,12 +168,20 @@ Public Class HomeTests
             SaveSetting("ZenveRen", "Settings", "Statement", "True")
             SaveSetting("ZenveRen", "Settings", "SQLAuth", "False")
             SaveSetting("ZenveRen", "Settings", "WinAuth", "True")
+            ' A dialog or message box left undisposed ends the process in a fatal exception after End.
+            Assert.True(Screen.LastExitCode = 0, Screen.LastOutput)
             Return
         End If
-        Dim f = Screen.Home()
-        f.rbStoredProc.Checked = True
-        f.rbSQLServer.Checked = True
-        f.btnExit.PerformClick()
+        ' Run as Main runs it, so the trial's message box is owned by the home form.
+        Dim f As New lorbetor.frmHome()
+        AddHandler f.Shown, Sub()
+                                Screen.Answers(GetType(lorbetor.frmDirectory)) = Sub(d) CType(d, lorbetor.frmDirectory).btnCancel.PerformClick()
+                                f.btnDirectory.PerformClick()
+                                f.rbStoredProc.Checked = True
+                                f.rbSQLServer.Checked = True
+                                f.btnExit.PerformClick()
+                            End Sub
+        Application.Run(f)
     End Sub
 
     <Fact> Public Sub HelpTipsAndWebsiteLink()

@@ -15,7 +15,7 @@ Partial Public NotInheritable Class DatabaseSetupControl
             For i = 0 To GetDataGridView1().Rows.Count - 1
 
                 ' Rows with an empty cell 20 keep their current combo items.
-                If GetDataGridView1().Rows(i).Cells(20).Value.ToString.Trim <> String.Empty Then
+                If Convert.ToString(GetDataGridView1().Rows(i).Cells(20).Value).Trim <> String.Empty Then
                     Dim ComboColuna As DataGridViewComboBoxCell = DirectCast(GetDataGridView1().Rows(i).Cells(21), DataGridViewComboBoxCell)
                     Dim ComboColuna21 As DataGridViewComboBoxCell = DirectCast(GetDataGridView1().Rows(i).Cells(23), DataGridViewComboBoxCell)
 
@@ -30,11 +30,11 @@ Partial Public NotInheritable Class DatabaseSetupControl
 
                             ' A settings entry belongs to this row when its Info1 equals cell 19,
                             ' the separator and cell 20 joined, all trimmed on the row side.
-                            If GetDataGridView1().Rows(i).Cells(19).Value.ToString.Trim + StringTable.GetString(311900296) + GetDataGridView1().Rows(i).Cells(20).Value.ToString.Trim = AppSettings.ConfLan(w).Info1 Then
+                            If Convert.ToString(GetDataGridView1().Rows(i).Cells(19).Value).Trim + StringTable.GetString(311900296) + Convert.ToString(GetDataGridView1().Rows(i).Cells(20).Value).Trim = AppSettings.ConfLan(w).Info1 Then
 
                                 ' Cell 21 gets a title only when cells 12 and 13 also match Info4
                                 ' and Info5. Cell 23 gets every title for the table.
-                                If GetDataGridView1().Rows(i).Cells(12).Value.ToString.Trim = AppSettings.ConfLan(w).Info4.Trim And GetDataGridView1().Rows(i).Cells(13).Value.ToString.Trim = AppSettings.ConfLan(w).Info5.ToString.Trim Then
+                                If Convert.ToString(GetDataGridView1().Rows(i).Cells(12).Value).Trim = AppSettings.ConfLan(w).Info4.Trim And Convert.ToString(GetDataGridView1().Rows(i).Cells(13).Value).Trim = AppSettings.ConfLan(w).Info5.ToString.Trim Then
                                     ComboColuna.Items.Add(AppSettings.ConfLan(w).Title.ToString.Trim)
                                 End If
 
@@ -441,7 +441,7 @@ Public NotInheritable Class SqlQueryHelper
                 result.SetValue(New Object(AppState.ColumnCount, maxRows) {})
 
                 '--- populating data
-                While theSqlDataReader.Read()
+                While nRows <= maxRows AndAlso theSqlDataReader.Read()
                     For i = 0 To AppState.ColumnCount - 1
                         result.GetValue()(i, nRows) = theSqlDataReader.GetValue(i)
                     Next

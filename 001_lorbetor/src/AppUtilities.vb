@@ -152,7 +152,7 @@ Public NotInheritable Class AppUtilities
     Public Function IsValidPath(ByVal strPath As String) As Boolean
         Try
             If System.Text.RegularExpressions.Regex.IsMatch(strPath, StringTable.GetString(311897294)) Then
-                If Path.GetPathRoot(strPath).Length >= 248 Then
+                If strPath.Length >= 248 Then
                     Return False
                 Else
                     Return True
@@ -222,6 +222,7 @@ Public NotInheritable Class AppUtilities
         Dim objFile As New System.IO.FileStream(strFilePath, FileMode.Open, FileAccess.Read)
         Dim objBinaryReader As New System.IO.BinaryReader(objFile)
         bytImage = objBinaryReader.ReadBytes(Convert.ToInt32(lngFileLength))
+        objBinaryReader.Close()
 
         Return bytImage
     End Function

@@ -18,13 +18,13 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
         Try
             If AppState.myTipoSeguridad = StringTable.bla(311888391) Then
                 AppState.mySeguridadServidor = StringTable.bla(311890259) & IIf(AppState.myServidor = String.Empty, txtServer.Text, AppState.myServidor) & StringTable.bla(311887045) & AppState.myUsuario & StringTable.bla(311887099) & txtUsuario.Text & StringTable.bla(311887278) & txtPassword.Text & StringTable.bla(311887169)
-                AppState.prSeguridadUltima = StringTable.bla(311890259) & IIf(AppState.myServidor = String.Empty, txtServer.Text, AppState.myServidor) & StringTable.bla(311890276) & txtUsuario.Text & StringTable.bla(311887278) & txtPassword.Text & StringTable.bla(311887169)
+                AppState.prSeguridadUltima = StringTable.bla(311890259) & IIf(AppState.myServidor = String.Empty, txtServer.Text, AppState.myServidor) & StringTable.bla(311890276) & txtUsuario.Text & StringTable.bla(311887278) & StringTable.bla(311887169)
                 SaveSetting(AppSettings.NombreAplicacion, AppSettings.SeccionConexion, StringTable.bla(311890221), AppState.prSeguridadUltima)
             End If
 
             If AppState.myTipoSeguridad = StringTable.bla(311888424) Then
                 AppState.mySeguridadServidor = StringTable.bla(311890259) & IIf(AppState.myServidor = String.Empty, txtServer.Text, AppState.myServidor) & StringTable.bla(311886987) & AppState.myUsuario & StringTable.bla(311887099) & txtUsuario.Text & StringTable.bla(311887278) & txtPassword.Text & StringTable.bla(311887169)
-                AppState.prSeguridadUltima = StringTable.bla(311890259) & IIf(AppState.myServidor = String.Empty, txtServer.Text, AppState.myServidor) & StringTable.bla(311890116) & txtUsuario.Text & StringTable.bla(311887278) & txtPassword.Text & StringTable.bla(311887169)
+                AppState.prSeguridadUltima = StringTable.bla(311890259) & IIf(AppState.myServidor = String.Empty, txtServer.Text, AppState.myServidor) & StringTable.bla(311890116) & txtUsuario.Text & StringTable.bla(311887278) & StringTable.bla(311887169)
                 SaveSetting(AppSettings.NombreAplicacion, AppSettings.SeccionConexion, StringTable.bla(311890221), AppState.prSeguridadUltima)
             End If
 
@@ -231,6 +231,9 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
 
         Catch ex As SqlException
             Exit Sub
+        Finally
+            If AppState.PendingReader IsNot Nothing Then AppState.PendingReader.Close()
+            If AppState.SecondConnection IsNot Nothing Then AppState.SecondConnection.Close()
         End Try
     End Sub
 

@@ -35,10 +35,11 @@ Public NotInheritable Class DataAccess
             Return
         End If
         Try
-            If da Is Nothing Then CreateDataHolder(connectionstring, commandText, tableName)
+            If da Is Nothing Then da = CreateAdapterHolder(connectionstring, commandText, tableName).GetDataAdapter()
             ds.EnforceConstraints = False
             da.Update(ds, tableName)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 End Class

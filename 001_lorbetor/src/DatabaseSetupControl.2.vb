@@ -200,13 +200,13 @@ Partial Public NotInheritable Class DatabaseSetupControl
                 ' This read sits outside the Try, so a file error reaches the caller.
                 Dim acoF As String = IO.File.ReadAllText(path + fi.Name)
 
+                Dim ENNECCTIONSTR As New System.Data.SqlClient.SqlConnection(AppState.ConnectionString)
                 Try
 
                     ' Each non-blank piece of the split runs as its own command, with the
                     ' SqlCommand default timeout of 30 seconds.
                     Dim SArray As String() = System.Text.RegularExpressions.Regex.Split(acoF, StringTable.GetString(311901346), (System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Multiline))
 
-                    Dim ENNECCTIONSTR As New System.Data.SqlClient.SqlConnection(AppState.ConnectionString)
 
                     ENNECCTIONSTR.Open()
 
@@ -222,6 +222,10 @@ Partial Public NotInheritable Class DatabaseSetupControl
                     ENNECCTIONSTR.Close()
 
                 Catch ex As SqlClient.SqlException
+                    ' A failing statement is logged in red in place of the green success entry.
+                    ENNECCTIONSTR.Close()
+                    CodeResolver.WriteLog(GetRichTextBox3(), ex.Message, Color.Red)
+                    Continue For
                 End Try
 
                 CodeResolver.WriteLog(GetRichTextBox3(), StringTable.GetString(311901460), Color.Green)

@@ -83,6 +83,7 @@ Partial Public NotInheritable Class DatabaseSetupControl
 		' template folder.
 		If Me.GetCheckBox2().Enabled = False Then Me.GetCheckBox2().Checked = False
 		If Me.GetCheckBox5().Enabled = False Then Me.GetCheckBox5().Checked = False
+		If Me.GetCheckBox4().Enabled = False Then Me.GetCheckBox4().Checked = False
 		' These database-type rules run last and override the folder-based enabling. CheckBox4 is
 		' forced off and disabled, and CheckBox5 as well when pe contains any of the listed
 		' substrings.

@@ -244,8 +244,9 @@ Partial Public NotInheritable Class DatabaseSetupControl
                     End If
                 End If
                 ' relationValid starts True, so this flag test keeps the advance to the relation
-                ' mode only.
-                If relationValid And InStr(AppSettings.ModeFlags, StringTable.GetString(311900989)) > 0 Then
+                ' mode only. A user sent back to page one above, for a type mismatch or an invalid
+                ' relation, does not advance.
+                If relationValid And GetTabControl1().SelectedTab IsNot GetTabPage1() And InStr(AppSettings.ModeFlags, StringTable.GetString(311900989)) > 0 Then
                     _currentMode = StringTable.GetString(311900823)
                     ShowNextStep()
                 End If

@@ -150,7 +150,7 @@ Partial Public NotInheritable Class DatabaseSetupControl
 
             ' A resize happens only for non-empty text, so clearing a cell never shrinks its
             ' column.
-            If Me.dtgLib.CurrentCell.Value.ToString.Trim <> String.Empty Then
+            If Convert.ToString(Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value).Trim <> String.Empty Then
                 Me.dtgLib.AutoResizeColumn(os.ColumnIndex)
             End If
         Catch ex As Exception
@@ -255,12 +255,12 @@ Partial Public NotInheritable Class DatabaseSetupControl
         Me.Cursor = Cursors.WaitCursor
         Try
             For i As Integer = 0 To Me.dtgLib.Rows.Count - 1
-                If Me.dtgLib.Rows(i).Cells(19).Value.ToString.Trim <> String.Empty Then
+                If Convert.ToString(Me.dtgLib.Rows(i).Cells(19).Value).Trim <> String.Empty Then
                     Dim tp As DataGridViewComboBoxCell = CType(Me.dtgLib.Rows(i).Cells(20), DataGridViewComboBoxCell)
                     tp.Items.Clear()
                     For j As Integer = 0 To AppSettings.Entries.Length - 1
                         If AppSettings.Entries(j).Column3 = StringTable.GetText(311897489) Then
-                            If Me.dtgLib.Rows(i).Cells(19).Value.ToString.Trim = AppSettings.Entries(j).Column5 Then
+                            If Convert.ToString(Me.dtgLib.Rows(i).Cells(19).Value).Trim = AppSettings.Entries(j).Column5 Then
                                 ' Duplicates are checked on the trimmed text, so Column7 values
                                 ' "A" and "A " add one item.
                                 If tp.Items.Contains(AppSettings.Entries(j).Column7.ToString.Trim) Then

@@ -44,12 +44,11 @@ Public NotInheritable Class ScriptGeneratorControl
             End If
 
 
-            ' The loop runs to Length-2, and the inner test allows only c < Length-2. With 5
-            ' entries, only pairs starting at 0, 1 and 2 are compared. One owner (baa) differing
-            ' from the next entry turns qc off and hides the Exclude Owner box.
+            ' The loop runs to Length-2, so every entry is compared with the next one. One owner
+            ' (baa) differing from the next entry turns qc off and hides the Exclude Owner box.
             For c As Integer = 0 To AppSettings.nu.Length - 2
                 If AppSettings.nu(c).azy = "Vistas" Then
-                    If c < AppSettings.nu.Length - 2 Then
+                    If c < AppSettings.nu.Length - 1 Then
                         If Not AppSettings.nu(c).baa = AppSettings.nu(c + 1).baa Then
                             AppSettings.qc = False
                             chkExcludeOwner.Visible = False
@@ -259,11 +258,14 @@ Public NotInheritable Class ScriptGeneratorControl
                 End If
             End If
         Next
+        ' As in SyncSelectAll, checkall is detached so the check states just loaded stay.
+        RemoveHandler chkSelectAll.CheckedChanged, AddressOf checkall
         If chkMaster.Items.Count = chkMaster.CheckedItems.Count Then
             chkSelectAll.Checked = True
         Else
             chkSelectAll.Checked = False
         End If
+        AddHandler chkSelectAll.CheckedChanged, AddressOf checkall
     End Sub
 
     Private Sub LoadTemplates()
@@ -341,13 +343,13 @@ Public NotInheritable Class ScriptGeneratorControl
 
     Private Sub ExecuteSql(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butExecute.Click
 
+        Dim cn As SqlConnection = New SqlConnection(AppState.adm)
         Try
-            ' The script is split at every occurrence of "GO" in any case, and each piece runs as
-            ' its own command on one open connection. Pieces holding only whitespace are skipped,
-            ' because a command with empty text cannot be executed. Only SqlException is caught
-            ' here.
-            Dim Master() As String = Regex.Split(RTSQL.Text, "GO", RegexOptions.IgnoreCase Or RegexOptions.Multiline)
-            Dim cn As SqlConnection = New SqlConnection(AppState.adm)
+            ' The script is split at every line that holds only "GO" in any case, and each piece
+            ' runs as its own command on one open connection. Pieces holding only whitespace are
+            ' skipped, because a command with empty text cannot be executed. Only SqlException is
+            ' caught here.
+            Dim Master() As String = Regex.Split(RTSQL.Text, "^\s*GO\s*$", RegexOptions.IgnoreCase Or RegexOptions.Multiline)
             cn.Open()
             For Each S As String In Master
                 If Not S.Trim = String.Empty Then
@@ -359,6 +361,8 @@ Public NotInheritable Class ScriptGeneratorControl
             butExecute.BackColor = Color.LightGreen ' Marcar Execute
         Catch boxEx As SqlException
             MsgBox(boxEx.Message)
+        Finally
+            cn.Close()
         End Try
 
     End Sub

@@ -47,7 +47,7 @@ Partial Public Class frmDisplayColumn
 		cn.Provider = "SQLOLEDB.1"
 		cn.Properties("Data Source").Value = sisDataSource
 		cn.Properties("Initial Catalog").Value = sisDatabase
-		cn.Properties("Integrated Security").Value = "SSPI"
+		If CType(Owner, frmHome).rbWindows.Checked Then cn.Properties("Integrated Security").Value = "SSPI"
 		cn.Properties("User ID").Value = sisUserID
 		cn.Properties("Password").Value = sisPassword
 		cn.Open()
@@ -159,6 +159,11 @@ Partial Public Class frmDisplayColumn
 		
 		rs.Close()
 		Close()
+	End Sub
+	
+	Private Sub frmDisplayColumn_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+		' OK or the window's close button: the connection opened in Load is released.
+		cn.Close()
 	End Sub
 	
 	Private Sub cmbDisplayColumn_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDisplayColumn.SelectedIndexChanged

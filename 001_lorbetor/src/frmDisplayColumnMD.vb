@@ -36,7 +36,7 @@ Public Class frmDisplayColumnMD
         cnn.Provider = "SQLOLEDB.1"
         cnn.Properties("Data Source").Value = sisDataSource
         cnn.Properties("Initial Catalog").Value = sisDatabase
-        cnn.Properties("Integrated Security").Value = "SSPI"
+        If CType(Owner, frmHome).rbWindows.Checked Then cnn.Properties("Integrated Security").Value = "SSPI"
         cnn.Properties("User ID").Value = sisUserID
         cnn.Properties("Password").Value = sisPassword
 
@@ -59,6 +59,7 @@ Public Class frmDisplayColumnMD
             rst.MoveNext()
         End While
         rst.Close()
+        cnn.Close()
 
     End Sub
 

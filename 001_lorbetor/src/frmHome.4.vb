@@ -46,8 +46,8 @@ Partial Public Class frmHome
         DB.Properties("Data Source").Value = sisDataSource
         DB.Properties("Initial Catalog").Value = sisDatabase
 
-        'Use The SSPI Integrated Security.
-        DB.Properties("Integrated Security").Value = "SSPI"
+        'Use The SSPI Integrated Security, or the SQL login.
+        If rbWindows.Checked Then DB.Properties("Integrated Security").Value = "SSPI"
         DB.Properties("User ID").Value = sisUserID
         DB.Properties("Password").Value = sisPassword
 
@@ -134,14 +134,18 @@ Partial Public Class frmHome
         'Release The connection.
         ADORstm = Nothing
         DB = Nothing
+        Exit Sub
 
 ERROR_HANDLER:
-        ' Only this error number shows a message. Any other error leaves the method with no
-        ' message, and the list and array may be only partly filled.
+        ' Every error shows its message, as the list and array may be only partly filled, and
+        ' closes the connection it left open.
+        If Not DB Is Nothing Then DB.Close()
         Select Case Err.Number
             Case -2147467259
                 MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
                 Resume EXIT_HANDLER
+            Case Else
+                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
         End Select
         Resume EXIT_HANDLER
 EXIT_HANDLER:
@@ -193,8 +197,10 @@ EXIT_HANDLER:
         DB.Properties("Data Source").Value = sisDataSource
         DB.Properties("Initial Catalog").Value = sisDatabase
 
-        'Use The SSPI Integrated Security.
-        DB.Properties("Integrated Security").Value = "SSPI"
+        'Use The SSPI Integrated Security, or the SQL login.
+        If rbWindows.Checked Then DB.Properties("Integrated Security").Value = "SSPI"
+        DB.Properties("User ID").Value = sisUserID
+        DB.Properties("Password").Value = sisPassword
 
         'Now open the connection.
         DB.Open()
@@ -299,8 +305,10 @@ EXIT_HANDLER:
         DB.Properties("Data Source").Value = sisDataSource
         DB.Properties("Initial Catalog").Value = sisDatabase
 
-        'Use The SSPI Integrated Security.
-        DB.Properties("Integrated Security").Value = "SSPI"
+        'Use The SSPI Integrated Security, or the SQL login.
+        If rbWindows.Checked Then DB.Properties("Integrated Security").Value = "SSPI"
+        DB.Properties("User ID").Value = sisUserID
+        DB.Properties("Password").Value = sisPassword
 
         'Now open the connection.
         DB.Open()
@@ -376,8 +384,8 @@ EXIT_HANDLER:
         DB.Properties("Data Source").Value = sisDataSource
         DB.Properties("Initial Catalog").Value = sisDatabase
 
-        'Use The SSPI Integrated Security.
-        DB.Properties("Integrated Security").Value = "SSPI"
+        'Use The SSPI Integrated Security, or the SQL login.
+        If rbWindows.Checked Then DB.Properties("Integrated Security").Value = "SSPI"
         DB.Properties("User ID").Value = sisUserID
         DB.Properties("Password").Value = sisPassword
 
@@ -450,12 +458,16 @@ EXIT_HANDLER:
         'Release The connection.
         ADORstm = Nothing
         DB = Nothing
+        Exit Sub
 
 ERROR_HANDLER:
+        If Not DB Is Nothing Then DB.Close()
         Select Case Err.Number
             Case -2147467259
                 MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
                 Resume EXIT_HANDLER
+            Case Else
+                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
         End Select
         Resume EXIT_HANDLER
 EXIT_HANDLER:
@@ -463,9 +475,8 @@ EXIT_HANDLER:
 
 
     Private Sub btnSelectAllM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAllM.Click
-        ' This relies on limit matching the number of chkMaster items, which fillChkMaster keeps
-        ' by counting in the same loop that adds them.
-        For x = 0 To limit - 1
+        ' Every listed item, also when loading the table failed before limit was counted again.
+        For x = 0 To chkMaster.Items.Count - 1
             chkMaster.SetItemChecked(x, True)
         Next
     End Sub

@@ -66,7 +66,7 @@ Partial Public Class frmHome
                 Call getDefChkDetail()
             End If
 
-            If chkMaster.CheckedItems.Count > 0 Then
+            If chkMaster.CheckedItems.Count > 0 And (rbDetail.Checked = False Or chkDetail.CheckedItems.Count > 0) Then
                 fldCount = chkMaster.CheckedItems.Count
                 fldCountDisp = chkMaster.CheckedItems.Count
 
@@ -285,9 +285,9 @@ Partial Public Class frmHome
                         End If
                     Next
                 Next
-                strFields = Mid(strFields, 1, Len(strFields) - 2)
-                strFields1 = Mid(strFields1, 1, Len(strFields1) - 2)
-                strFields2 = Mid(strFields2, 1, Len(strFields2) - 2)
+                If strFields <> "" Then strFields = Mid(strFields, 1, Len(strFields) - 2)
+                If strFields1 <> "" Then strFields1 = Mid(strFields1, 1, Len(strFields1) - 2)
+                If strFields2 <> "" Then strFields2 = Mid(strFields2, 1, Len(strFields2) - 2)
 
                 strSelect = "Select " & strFields & " From " & strTableB
 
@@ -418,7 +418,8 @@ Partial Public Class frmHome
                         MsgBox("This template requires same names for the KEY fields of master (primary key) and master-detail (foreign key) tables." & _
                         vbCr & vbCr & "Please change the foreign key field name '" & matchSeekField & "' of master-detail table to '" & Mid(seekField(0), 2, Len(seekField(0)) - 2) & _
                         "' and try again." & vbCr & vbCr & "This is the minor limitation for this template, which is currently being worked upon.", MsgBoxStyle.Critical, cmbLayout.Text)
-                        End
+                        Cursor = Cursors.Default
+                        Exit Sub
                     End If
 
 

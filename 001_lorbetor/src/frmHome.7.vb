@@ -99,7 +99,7 @@ Partial Public Class frmHome
         cnADO2.Properties("Data Source").Value = sisDataSource
         cnADO2.Properties("Initial Catalog").Value = sisDatabase
 
-        cnADO2.Properties("Integrated Security").Value = "SSPI"
+        If rbWindows.Checked Then cnADO2.Properties("Integrated Security").Value = "SSPI"
         cnADO2.Properties("User ID").Value = sisUserID
         cnADO2.Properties("Password").Value = sisPassword
 
@@ -132,14 +132,13 @@ Partial Public Class frmHome
         cnADO2 = Nothing
 
 errHAndler:
-        ' Error -2147467259 is shown to the user. Every other error continues silently at the next
-        ' line.
+        ' Error -2147467259 is shown to the user. Any error ends the listing, so a connection that
+        ' failed is never read.
         Select Case Err.Number
             Case -2147467259
                 MsgBox(Err.Description, 16, "ZenveRen")
-                Resume Next
         End Select
-        Resume Next
+        Exit Sub
 
     End Sub
 
@@ -159,7 +158,7 @@ errHAndler:
         ' database_name column.
         cnADO2.Properties("Initial Catalog").Value = "master"
 
-        cnADO2.Properties("Integrated Security").Value = "SSPI"
+        If rbWindows.Checked Then cnADO2.Properties("Integrated Security").Value = "SSPI"
         cnADO2.Properties("User ID").Value = sisUserID
         cnADO2.Properties("Password").Value = sisPassword
         cnADO2.Open()
@@ -184,9 +183,8 @@ errHAndler:
         Select Case Err.Number
             Case -2147467259
                 MsgBox(Err.Description, 16, "ZenveRen")
-                Resume Next
         End Select
-        Resume Next
+        Exit Sub
 
     End Sub
 
@@ -199,8 +197,8 @@ errHAndler:
         Cursor = Cursors.WaitCursor
         PopulateTable()
 
-        ' The selected index is stored, not the name. frmHome_Load restores it by index.
-        SaveSetting("ZenveRen", "Settings", "Database", Me.cmbDatabase.SelectedIndex)
+        ' The name is stored, so frmHome_Load restores the same database wherever it is listed.
+        SaveSetting("ZenveRen", "Settings", "Database", Me.cmbDatabase.Text)
 
         SaveSetting("ZenveRen", "Settings", "User", Me.txtUser.Text)
         SaveSetting("ZenveRen", "Settings", "SQLAuth", Me.rbSQLServer.Checked)
@@ -239,11 +237,9 @@ errHAndler:
         ' is set after this check.
         If txtServer.Text <> String.Empty And Trim(txtServer.Text) <> "" And txtServer.Text <> "[Server Name]" Then
             getSQLDatabases()
-            ' The database is restored by its saved list position, so it only matches if the
-            ' server returns databases in the same order. Setting SelectedIndex raises
-            ' SelectedIndexChanged, which sets sisDatabase. The default "-1" leaves nothing
-            ' selected.
-            cmbDatabase.SelectedIndex = CInt(GetSetting("ZenveRen", "Settings", "Database", "-1"))
+            ' The database is restored by its saved name. Selecting it raises SelectedIndexChanged,
+            ' which sets sisDatabase. A name no longer listed leaves nothing selected.
+            cmbDatabase.SelectedItem = GetSetting("ZenveRen", "Settings", "Database", "")
             rbSQLServer.Checked = CBool(GetSetting("ZenveRen", "Settings", "SQLAuth", CStr(rbSQLServer.Checked)))
             rbWindows.Checked = CBool(GetSetting("ZenveRen", "Settings", "WinAuth", CStr(rbWindows.Checked)))
             rbStatement.Checked = CBool(GetSetting("ZenveRen", "Settings", "Statement", CStr(rbStatement.Checked)))

@@ -42,7 +42,7 @@ Partial Public Class frmHome
 
             .Properties("Data Source").Value = sisDataSource
             .Properties("Initial Catalog").Value = sisDatabase
-            .Properties("Integrated Security").Value = "SSPI"
+            If rbWindows.Checked Then .Properties("Integrated Security").Value = "SSPI"
 
             .Properties("User ID").Value = sisUserID
             .Properties("Password").Value = sisPassword
@@ -124,7 +124,7 @@ Partial Public Class frmHome
 
             .Properties("Data Source").Value = sisDataSource
             .Properties("Initial Catalog").Value = sisDatabase
-            .Properties("Integrated Security").Value = "SSPI"
+            If rbWindows.Checked Then .Properties("Integrated Security").Value = "SSPI"
 
             .Properties("User ID").Value = sisUserID
             .Properties("Password").Value = sisPassword
@@ -199,7 +199,7 @@ Partial Public Class frmHome
 
             .Properties("Data Source").Value = sisDataSource
             .Properties("Initial Catalog").Value = sisDatabase
-            .Properties("Integrated Security").Value = "SSPI"
+            If rbWindows.Checked Then .Properties("Integrated Security").Value = "SSPI"
 
             .Properties("User ID").Value = sisUserID
             .Properties("Password").Value = sisPassword
@@ -253,7 +253,7 @@ Partial Public Class frmHome
 
             .Properties("Data Source").Value = sisDataSource
             .Properties("Initial Catalog").Value = sisDatabase
-            .Properties("Integrated Security").Value = "SSPI"
+            If rbWindows.Checked Then .Properties("Integrated Security").Value = "SSPI"
 
             .Properties("User ID").Value = sisUserID
             .Properties("Password").Value = sisPassword
@@ -407,7 +407,7 @@ Partial Public Class frmHome
 
                 .Properties("Data Source").Value = sisDataSource
                 .Properties("Initial Catalog").Value = sisDatabase
-                .Properties("Integrated Security").Value = "SSPI"
+                If rbWindows.Checked Then .Properties("Integrated Security").Value = "SSPI"
 
                 .Properties("User ID").Value = sisUserID
                 .Properties("Password").Value = sisPassword
@@ -493,7 +493,7 @@ Partial Public Class frmHome
 
                 .Properties("Data Source").Value = sisDataSource
                 .Properties("Initial Catalog").Value = sisDatabase
-                .Properties("Integrated Security").Value = "SSPI"
+                If rbWindows.Checked Then .Properties("Integrated Security").Value = "SSPI"
 
                 .Properties("User ID").Value = sisUserID
                 .Properties("Password").Value = sisPassword

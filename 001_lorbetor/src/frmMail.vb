@@ -34,7 +34,7 @@ Public Class frmMail
                 EmailTextBox.Focus()
                 Me.Cursor = Cursors.Default
                 Exit Sub
-            ElseIf (EmailAddressCheck(EmailTextBox.Text) = False) Then
+            ElseIf (EmailAddressCheck(EmailTextBox.Text.Trim()) = False) Then
                 ' Focus on input
                 MsgBox("Please Enter your Valid Email Address", MsgBoxStyle.Critical)
                 EmailTextBox.Focus()

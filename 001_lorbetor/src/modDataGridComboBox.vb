@@ -126,7 +126,7 @@ Module modDataGridComboBox
         PrintLine(1, strImports)
         strImports = "            _comboBox.Visible = False"
         PrintLine(1, strImports)
-        strImports = "            AddHandler DataGridTableStyle.DataGrid.Scroll, _"
+        strImports = "            RemoveHandler DataGridTableStyle.DataGrid.Scroll, _"
         PrintLine(1, strImports)
         strImports = "                AddressOf DataGrid_Scroll"
         PrintLine(1, strImports)

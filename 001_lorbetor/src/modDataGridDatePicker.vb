@@ -71,7 +71,8 @@ Module modDataGridDatePicker
         str = "            datePicker.Bounds = Rectangle.Empty"
         PrintLine(1, str)
         PrintLine(1)
-        str = "            AddHandler datePicker.ValueChanged, _"
+        ' The handler Edit added is released, so the next Edit's value does not mark a change.
+        str = "            RemoveHandler datePicker.ValueChanged, _"
         PrintLine(1, str)
         str = "            AddressOf TimePickerValueChanged"
         PrintLine(1, str)
@@ -83,8 +84,8 @@ Module modDataGridDatePicker
         PrintLine(1, str)
         str = "            End If"
         PrintLine(1, str)
-        ' The flag is cleared before the write. Any exception from SetColumnValueAtRow is
-        ' swallowed, and Commit returns True either way.
+        ' The flag is cleared before the write. An exception from SetColumnValueAtRow makes
+        ' Commit return False, so the grid does not take the edit as saved.
         str = "            isEditing = False"
         PrintLine(1, str)
         PrintLine(1)
@@ -95,6 +96,8 @@ Module modDataGridDatePicker
         str = "                SetColumnValueAtRow(dataSource, rowNum, value)"
         PrintLine(1, str)
         str = "            Catch"
+        PrintLine(1, str)
+        str = "                Return False"
         PrintLine(1, str)
         str = "            End Try"
         PrintLine(1, str)

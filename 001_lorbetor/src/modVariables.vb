@@ -100,11 +100,11 @@ Module modVariables
         Dim totSpaces As Integer
 
         'convert to form where alphabetics are treated consistently
-        strTemp = StrConv(inString, vbProperCase)
+        strTemp = Trim$(StrConv(inString, vbProperCase))
 
-        ' The loop runs over the trimmed length. For example, "abc" becomes "Abc": 7 + 10 + 10 =
-        ' 27, and length 3 returns 27.
-        strLength = Len(Trim$(strTemp))
+        ' The loop runs over the trimmed text. For example, "abc" becomes "Abc": 12 + 10 + 10 =
+        ' 32, and length 3 returns 32.
+        strLength = Len(strTemp)
         totSpaces = 0
 
         'scaling factor derived from sampling of 1,000 alphabetic words and 
@@ -116,10 +116,8 @@ Module modVariables
         For colCounter = 1 To strLength
             ChrToTest = CStr(Mid$(strTemp, colCounter, 1))
 
-            ' Select Case takes the first matching Case, so "A" counts 7 here and never reaches
-            ' the 12 group.
             Select Case ChrToTest
-                Case "I", "f", "i", "j", "l", "t", " ", "A"    '7/10 width
+                Case "I", "f", "i", "j", "l", "t", " "    '7/10 width
                     totSpaces = totSpaces + 7
 
                 Case "r", "-" '8/10 width

@@ -220,6 +220,19 @@ Public Class GenerateTests
         Assert.Equal({"120.00", "75.25"}, Names(Rows(f, "Details"), "Amount"))
         Find(f, "2")
         Assert.Equal({"3000.00"}, Names(Rows(f, "Details"), "Amount"))
+        ' The date column: after a committed edit, an empty date that is only entered stays empty.
+        details = Rows(f, "Details")
+        details.Rows.Add(details.NewRow())
+        Dim grid = CType(Screen.Member(f, "grdDetail"), DataGrid)
+        Dim column = grid.TableStyles(0).GridColumnStyles("Order Date")
+        Dim source = CType(grid.BindingContext(grid.DataSource, grid.DataMember), CurrencyManager)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim edit = column.GetType().GetMethod("Edit", flags, Nothing, {GetType(CurrencyManager), GetType(Integer), GetType(Drawing.Rectangle), GetType(Boolean), GetType(String), GetType(Boolean)}, Nothing)
+        For Each index In {0, details.Rows.Count - 1}
+            edit.Invoke(column, {source, index, New Drawing.Rectangle(0, 0, 145, 20), False, Nothing, True})
+            column.GetType().GetMethod("Commit", flags).Invoke(column, {source, index})
+        Next
+        Assert.True(IsDBNull(details.Rows(details.Rows.Count - 1)("Order Date")))
     End Sub
 
     <Fact> Public Sub ViewScreens()
@@ -290,6 +303,31 @@ Public Class GenerateTests
         Directory.CreateDirectory(Path.Combine(folder, "Category"))
         again.btnGenerate.PerformClick()
         Assert.Contains(Screen.Messages, Function(m) m.StartsWith("This Folder already contains a folder named 'Category'."))
+    End Sub
+
+    <Fact> Public Sub GenerateWithOnlyTheKeyOrNoDetailTable()
+        If Screen.Apart("GenerateTests.GenerateWithOnlyTheKeyOrNoDetailTable") Then Return
+        Dim folder = Screen.Output("KeyOnly")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Directory.CreateDirectory(folder)
+        Dim f = Screen.Connected()
+        Screen.AnswerDisplayColumns()
+        f.txtPath.Text = folder
+        ' Master-detail with no detail table chosen: there is nothing to generate.
+        f.rbDetail.Checked = True
+        f.cmbMaster.SelectedItem = "Customer"
+        f.cmbLayout.SelectedItem = "Classic - Wide"
+        f.btnGenerate.PerformClick()
+        Assert.Empty(Directory.GetDirectories(folder))
+        ' Only the identity key checked: the screen is written.
+        f.rbMaster.Checked = True
+        f.cmbMaster.SelectedItem = "Category"
+        f.cmbMaster.SelectedItem = "Customer"
+        Assert.Equal({"CustomerID"}, f.chkMaster.CheckedItems.Cast(Of String)())
+        f.cmbLayout.SelectedItem = "Classic - Wide"
+        f.btnGenerate.PerformClick()
+        Assert.Contains(Screen.Messages, Function(m) m.StartsWith("VB.Net 2003 + SQL Code successfully generated"))
+        Assert.True(File.Exists(Path.Combine(folder, "Customer", "frmCustomer.vb")))
     End Sub
 
     <Fact> Public Sub DetailWithoutKeyIsKeyedOnItsFirstCheckedColumn()

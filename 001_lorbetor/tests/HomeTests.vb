@@ -11,14 +11,20 @@ Public Class HomeTests
     <Fact> Public Sub StartShowsTrialAndRestoresSettings()
         If Screen.Apart("HomeTests.StartShowsTrialAndRestoresSettings") Then Return
         SaveSetting("ZenveRen", "Settings", "Server", "localhost")
-        SaveSetting("ZenveRen", "Settings", "Database", "1")
+        SaveSetting("ZenveRen", "Settings", "Database", "Sample")
         Dim f = Screen.Home()
         Assert.Contains(Screen.Messages, Function(m) m.EndsWith("day(s) of evaluation left"))
         Assert.Contains("[Fully-functional TRIAL Copy]", f.Text)
         Assert.True(f.Visible)
         Assert.Equal("localhost", f.txtServer.Text)
         Assert.Contains("Sample", Names(f.cmbDatabase.Items))
-        Assert.Equal(1, f.cmbDatabase.SelectedIndex)
+        Assert.Equal("Sample", f.cmbDatabase.SelectedItem)
+        ' A saved database the server no longer lists is not restored.
+        SaveSetting("ZenveRen", "Settings", "Database", "Dropped")
+        Dim again = Screen.Home()
+        Assert.True(again.Visible)
+        Assert.Equal(-1, again.cmbDatabase.SelectedIndex)
+        SaveSetting("ZenveRen", "Settings", "Database", "Sample")
     End Sub
 
     <Fact> Public Sub ServerStepListsDatabases()
@@ -46,6 +52,32 @@ Public Class HomeTests
         f.rbWindows.Checked = True
         Assert.False(f.txtUser.Enabled Or f.txtPasswd.Enabled Or f.txtLogin.Enabled Or f.txtLoginPwd.Enabled)
         Assert.Equal("Connect Server >>", f.btnServerLogin.Text)
+    End Sub
+
+    <Fact> Public Sub SqlServerLoginIsUsed()
+        If Screen.Apart("HomeTests.SqlServerLoginIsUsed") Then Return
+        Dim f = Screen.Home()
+        f.rbSQLServer.Checked = True
+        f.txtServer.Text = "localhost"
+        f.txtUser.Text = "zenveren"
+        f.txtPasswd.Text = "wrong"
+        f.btnServerLogin.PerformClick()
+        Assert.Empty(f.cmbDatabase.Items)
+        Assert.Contains(Screen.Messages, Function(m) m.Contains("zenveren"))
+        f.txtPasswd.Text = "zenveren"
+        f.btnServerLogin.PerformClick()
+        f.cmbDatabase.SelectedItem = "Sample"
+        f.btnDatabase.PerformClick()
+        Assert.Contains("Customer", Names(f.cmbMaster.Items))
+        ' A database that can't be opened shows the error and lists no tables.
+        f.txtPasswd.Text = "wrong"
+        Screen.Messages.Clear()
+        f.btnDatabase.PerformClick()
+        Assert.Empty(f.cmbMaster.Items)
+        Assert.Single(Screen.Messages)
+        SaveSetting("ZenveRen", "Settings", "SQLAuth", "False")
+        SaveSetting("ZenveRen", "Settings", "WinAuth", "True")
+        SaveSetting("ZenveRen", "Settings", "User", "")
     End Sub
 
     <Fact> Public Sub DatabaseStepListsTablesAndViews()

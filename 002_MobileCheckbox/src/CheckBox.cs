@@ -249,7 +249,8 @@ namespace MobileCheckbox
                 RenderLabel(writer);
             }
                 
-            writer.WriteBreak();
+            if(Control.BreakAfter)
+                writer.WriteBreak();
             writer.ExitStyle(Style, false);
             writer.ExitLayout(Style);
         }

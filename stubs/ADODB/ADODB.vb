@@ -192,11 +192,13 @@ Namespace ADODB
         Friend ReadOnly Names As New List(Of String)
         Private ReadOnly _rows As New List(Of Object())
         Private _pos As Integer
+        Private ReadOnly _open As Boolean
 
         Public Sub New()
         End Sub
 
         Friend Sub New(ByVal reader As NpgsqlDataReader)
+            _open = True
             For i = 0 To reader.FieldCount - 1
                 Names.Add(reader.GetName(i))
             Next
@@ -214,8 +216,10 @@ Namespace ADODB
             End Get
         End Property
 
+        ''' <summary>As in ADO, a recordset that no command opened can't be read.</summary>
         Public ReadOnly Property EOF As Boolean
             Get
+                If Not _open Then Throw New COMException("Operation is not allowed when the object is closed.", -2146824584)
                 Return _pos >= _rows.Count
             End Get
         End Property

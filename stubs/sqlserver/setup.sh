@@ -1,7 +1,8 @@
 #!/bin/bash
 # Starts the SQL Server stand-in: installs PostgreSQL where it is missing, starts its server,
 # loads the SQL Server catalog into template1 and (re)creates the databases master and Sample.
-# The operating-system user gets a role, so Integrated Security=SSPI (the local socket) works.
+# The operating-system user gets a role, so Integrated Security=SSPI (the local socket) works, and
+# the SQL login zenveren (password zenveren) reads every database over TCP.
 set -euo pipefail
 here="$(cd "$(dirname "$0")" && pwd)"
 if ! command -v pg_lsclusters >/dev/null; then
@@ -21,6 +22,8 @@ psql_pg() { su postgres -c "psql -q -v ON_ERROR_STOP=1 -d $1"; }
 me="$(id -un)"
 psql_pg postgres <<SQL
 SELECT 'CREATE ROLE "$me" LOGIN SUPERUSER' WHERE NOT EXISTS (SELECT FROM pg_roles WHERE rolname = '$me')
+\\gexec
+SELECT 'CREATE ROLE zenveren LOGIN PASSWORD ''zenveren'' IN ROLE pg_read_all_data' WHERE NOT EXISTS (SELECT FROM pg_roles WHERE rolname = 'zenveren')
 \\gexec
 DROP DATABASE IF EXISTS master;
 DROP DATABASE IF EXISTS "Sample";

@@ -54,7 +54,7 @@ Namespace Global.ZenveRen
                 Invalidate()
             End If
             _comboBox.Visible = False
-            AddHandler DataGridTableStyle.DataGrid.Scroll, _
+            RemoveHandler DataGridTableStyle.DataGrid.Scroll, _
                 AddressOf DataGrid_Scroll
         End Sub
 

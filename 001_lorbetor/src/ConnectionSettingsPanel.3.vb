@@ -226,8 +226,6 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
 
                 End If
             Loop
-            AppState.PendingReader.Close()
-            AppState.SecondConnection.Close()
 
         Catch ex As SqlException
             Exit Sub

@@ -48,12 +48,10 @@ Public NotInheritable Class ScriptGeneratorControl
             ' (baa) differing from the next entry turns qc off and hides the Exclude Owner box.
             For c As Integer = 0 To AppSettings.nu.Length - 2
                 If AppSettings.nu(c).azy = "Vistas" Then
-                    If c < AppSettings.nu.Length - 1 Then
-                        If Not AppSettings.nu(c).baa = AppSettings.nu(c + 1).baa Then
-                            AppSettings.qc = False
-                            chkExcludeOwner.Visible = False
-                            Exit For
-                        End If
+                    If Not AppSettings.nu(c).baa = AppSettings.nu(c + 1).baa Then
+                        AppSettings.qc = False
+                        chkExcludeOwner.Visible = False
+                        Exit For
                     End If
                 End If
             Next
@@ -357,7 +355,6 @@ Public NotInheritable Class ScriptGeneratorControl
                     cm.ExecuteNonQuery()
                 End If
             Next
-            cn.Close()
             butExecute.BackColor = Color.LightGreen ' Marcar Execute
         Catch boxEx As SqlException
             MsgBox(boxEx.Message)

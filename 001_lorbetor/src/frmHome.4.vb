@@ -140,13 +140,7 @@ ERROR_HANDLER:
         ' Every error shows its message, as the list and array may be only partly filled, and
         ' closes the connection it left open.
         If Not DB Is Nothing Then DB.Close()
-        Select Case Err.Number
-            Case -2147467259
-                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
-                Resume EXIT_HANDLER
-            Case Else
-                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
-        End Select
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
         Resume EXIT_HANDLER
 EXIT_HANDLER:
     End Sub
@@ -462,13 +456,7 @@ EXIT_HANDLER:
 
 ERROR_HANDLER:
         If Not DB Is Nothing Then DB.Close()
-        Select Case Err.Number
-            Case -2147467259
-                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
-                Resume EXIT_HANDLER
-            Case Else
-                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
-        End Select
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
         Resume EXIT_HANDLER
 EXIT_HANDLER:
     End Sub

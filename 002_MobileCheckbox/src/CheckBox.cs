@@ -233,7 +233,6 @@ namespace MobileCheckbox
         public override void Render(HtmlMobileTextWriter writer)
         {
             String postName = this.Control.UniqueID;
-            Alignment layout = Control.Alignment;
 
             writer.EnterLayout(Style);
             writer.EnterStyle(Style);
@@ -328,7 +327,7 @@ namespace MobileCheckbox
 
             if(itemValue == string.Empty)
             {
-                dataChanged = (Control.Checked == handled);
+                dataChanged = Control.Checked;
                 Control.Checked=false;
             }
             else if(itemValue=="1")

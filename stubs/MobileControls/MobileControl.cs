@@ -70,11 +70,6 @@ namespace System.Web.UI.MobileControls
 
         public Style Style { get { return style; } }
 
-        public Alignment Alignment {
-            get { return style.Alignment; }
-            set { style.Alignment = value; }
-        }
-
         public bool BreakAfter {
             get { object b = ViewState["BreakAfter"]; return b == null || (bool)b; }
             set { ViewState["BreakAfter"] = value; }

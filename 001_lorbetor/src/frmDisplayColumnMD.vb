@@ -12,12 +12,10 @@ Public Class frmDisplayColumnMD
 
     End Sub
 
-    Private Sub frmDisplayColumn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDisplayColumnMD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rst As Recordset
         Dim cnn As Connection
-        Dim rstColumnName As New Recordset
         Dim cmdColumnName As Command
-        Dim cnnColumnName As New Connection
 
         lblColumnName.Text = FKColumnName
         Me.Text = "Foreign Table: " & FKTableName

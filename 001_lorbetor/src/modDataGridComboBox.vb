@@ -52,7 +52,7 @@ Module modDataGridComboBox
         PrintLine(1, strImports)
         strImports = "        Private _comboBox As DataGridComboBox"
         PrintLine(1, strImports)
-        strImports = "        Private _sorce As CurrencyManager"
+        strImports = "        Private _source As CurrencyManager"
         PrintLine(1, strImports)
         strImports = "        Private _rowNumber As Integer"
         PrintLine(1, strImports)
@@ -68,7 +68,7 @@ Module modDataGridComboBox
         PrintLine(1, strImports)
         strImports = "                ByVal valueMember As String)"
         PrintLine(1, strImports)
-        strImports = "            _sorce = Nothing"
+        strImports = "            _source = Nothing"
         PrintLine(1, strImports)
         strImports = "            _editing = False"
         PrintLine(1, strImports)
@@ -116,7 +116,7 @@ Module modDataGridComboBox
         PrintLine(1, strImports)
         strImports = "                _editing = False"
         PrintLine(1, strImports)
-        strImports = "                SetColumnValueAtRow(_sorce, _rowNumber, _"
+        strImports = "                SetColumnValueAtRow(_source, _rowNumber, _"
         PrintLine(1, strImports)
         strImports = "                    _comboBox.Text)"
         PrintLine(1, strImports)
@@ -172,7 +172,7 @@ Module modDataGridComboBox
         PrintLine(1, strImports)
         strImports = "            MyBase.SetDataGridInColumn(value)"
         PrintLine(1, strImports)
-        strImports = "            _comboBox.Parent = CType(value, Control)"
+        strImports = "            _comboBox.Parent = value"
         PrintLine(1, strImports)
         strImports = "        End Sub"
         PrintLine(1, strImports)
@@ -209,7 +209,7 @@ Module modDataGridComboBox
         PrintLine(1)
         strImports = "            _rowNumber = rowNum"
         PrintLine(1, strImports)
-        strImports = "            _sorce = source"
+        strImports = "            _source = source"
         PrintLine(1, strImports)
         PrintLine(1)
         strImports = "            _comboBox.Bounds = bounds"

@@ -12,14 +12,14 @@ Namespace Global.ZenveRen
     Public Class DataGridComboBoxColumn
         Inherits DataGridTextBoxColumn
         Private _comboBox As DataGridComboBox
-        Private _sorce As CurrencyManager
+        Private _source As CurrencyManager
         Private _rowNumber As Integer
         Private _editing As Boolean
 
         Public Sub New(ByVal dataSource As DataView, _
                 ByVal displayMember As String, _
                 ByVal valueMember As String)
-            _sorce = Nothing
+            _source = Nothing
             _editing = False
 
             _comboBox = New DataGridComboBox
@@ -49,7 +49,7 @@ Namespace Global.ZenveRen
                 ' Leave gets no source or row arguments, so the ones saved by Edit are used. The
                 ' text goes through the SetColumnValueAtRow override below and is mapped to the
                 ' value member.
-                SetColumnValueAtRow(_sorce, _rowNumber, _
+                SetColumnValueAtRow(_source, _rowNumber, _
                     _comboBox.Text)
                 Invalidate()
             End If
@@ -82,7 +82,7 @@ Namespace Global.ZenveRen
             MyBase.SetDataGridInColumn(value)
             ' Parenting the combo to the grid puts it in the grid's coordinates, which is what the
             ' bounds passed to Edit use.
-            _comboBox.Parent = CType(value, Control)
+            _comboBox.Parent = value
         End Sub
 
         Protected Overrides Sub ConcedeFocus()
@@ -105,7 +105,7 @@ Namespace Global.ZenveRen
 
             ' Leave has no arguments, so it relies on this row and source.
             _rowNumber = rowNum
-            _sorce = source
+            _source = source
 
             _comboBox.Bounds = bounds
             _comboBox.RightToLeft = _

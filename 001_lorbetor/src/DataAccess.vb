@@ -8,19 +8,19 @@ Public NotInheritable Class DataAccess
 #End Region
 
     Public Shared Function CreateDataHolder(ByVal connectionstring As String, ByVal commandText As String, ByVal tableName As String) As DataSetHolder
-        Dim dm As DataSetHolder = New DataSetHolder()
-        dm.SetDataSet(FillDataSet(connectionstring, commandText, tableName))
-        dm.SetDataTable(dm.GetDataSet().Tables(tableName))
-        dm.SetDataView(dm.GetDataTable().DefaultView)
-        Return dm
+        Dim holder As DataSetHolder = New DataSetHolder()
+        holder.SetDataSet(FillDataSet(connectionstring, commandText, tableName))
+        holder.SetDataTable(holder.GetDataSet().Tables(tableName))
+        holder.SetDataView(holder.GetDataTable().DefaultView)
+        Return holder
     End Function
 
     Public Shared Function CreateAdapterHolder(ByVal connectionstring As String, ByVal commandText As String, ByVal tableName As String) As DataAdapterHolder
-        Dim gdp As DataAdapterHolder = New DataAdapterHolder()
-        gdp.SetDataAdapter(New SqlDataAdapter(commandText, connectionstring))
-        Dim cmdBuilder As SqlCommandBuilder = New SqlCommandBuilder(gdp.GetDataAdapter())
-        gdp.GetDataAdapter().Fill(CreateDataHolder(connectionstring, commandText, tableName).GetDataSet(), tableName)
-        Return gdp
+        Dim holder As DataAdapterHolder = New DataAdapterHolder()
+        holder.SetDataAdapter(New SqlDataAdapter(commandText, connectionstring))
+        Dim cmdBuilder As SqlCommandBuilder = New SqlCommandBuilder(holder.GetDataAdapter())
+        holder.GetDataAdapter().Fill(CreateDataHolder(connectionstring, commandText, tableName).GetDataSet(), tableName)
+        Return holder
     End Function
 
     Public Shared Function FillDataSet(ByVal connectionstring As String, ByVal commandText As String, ByVal tableName As String) As DataSet
@@ -34,12 +34,8 @@ Public NotInheritable Class DataAccess
         If ds Is Nothing Then
             Return
         End If
-        Try
-            If da Is Nothing Then da = CreateAdapterHolder(connectionstring, commandText, tableName).GetDataAdapter()
-            ds.EnforceConstraints = False
-            da.Update(ds, tableName)
-        Catch ex As Exception
-            Throw
-        End Try
+        If da Is Nothing Then da = CreateAdapterHolder(connectionstring, commandText, tableName).GetDataAdapter()
+        ds.EnforceConstraints = False
+        da.Update(ds, tableName)
     End Sub
 End Class

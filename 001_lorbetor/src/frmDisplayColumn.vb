@@ -9,13 +9,9 @@ Partial Public Class frmDisplayColumn
 		InitializeComponent()
 	End Sub
 
-	Dim Cnxn As ADODB.Connection
-	Dim rst As ADODB.Recordset
-	
 	Dim cn As ADODB.Connection = New ADODB.ConnectionClass
 	Dim cmd As ADODB.Command = New ADODB.CommandClass
 	Dim rs As ADODB.Recordset = New ADODB.RecordsetClass
-	Dim fldloop As ADODB.Field
 	Dim prm As ADODB.Parameter
 	
 	Dim recCount As Integer
@@ -40,9 +36,6 @@ Partial Public Class frmDisplayColumn
 		If FKTable = "D" Then
 			lblHeading.Text = "Select 'DisplayMember' for the following Foreign-Field, 'Related to' Detail-Table"
 		End If
-		
-		Cnxn = New ADODB.Connection
-		rst = New ADODB.Recordset
 		
 		cn.Provider = "SQLOLEDB.1"
 		cn.Properties("Data Source").Value = sisDataSource

@@ -27,15 +27,13 @@ Partial Public Class frmHome
         cmbDetail.Items.Clear()
 
         Dim Cnn As Connection
-        Dim Cmd, CmDetail As ADODB.Command
+        Dim Cmd As ADODB.Command
         Dim Prm As Parameter
-        Dim Rst, RsDetail As Recordset
+        Dim Rst As Recordset
 
         Cnn = New ADODB.Connection
         Cmd = New ADODB.Command
-        CmDetail = New ADODB.Command
         Rst = New ADODB.Recordset
-        RsDetail = New ADODB.Recordset
 
         With Cnn
             .Provider = "SQLOLEDB.1" 'pointing to SQL Server
@@ -60,8 +58,8 @@ Partial Public Class frmHome
             Prm = .CreateParameter("pktable_name", _
             ADODB.DataTypeEnum.adVarChar, _
             ADODB.ParameterDirectionEnum.adParamInput, _
-            Len("" & "" & cmbMaster.Text & "" & ""), _
-            "" & "" & cmbMaster.Text & "" & "") 'stored procedure input parameter
+            Len(cmbMaster.Text), _
+            cmbMaster.Text) 'stored procedure input parameter
 
             .Parameters.Append(Prm) 'add more parameters
 
@@ -140,8 +138,8 @@ Partial Public Class frmHome
             Prm = .CreateParameter("table_name", _
             ADODB.DataTypeEnum.adVarChar, _
             ADODB.ParameterDirectionEnum.adParamInput, _
-            Len("" & "" & cmbMaster.Text & "" & ""), _
-            "" & "" & cmbMaster.Text & "" & "") 'stored procedure input parameter
+            Len(cmbMaster.Text), _
+            cmbMaster.Text) 'stored procedure input parameter
 
             .Parameters.Append(Prm) 'add more parameters
 
@@ -215,8 +213,8 @@ Partial Public Class frmHome
             Prm = .CreateParameter("table_name", _
             ADODB.DataTypeEnum.adVarChar, _
             ADODB.ParameterDirectionEnum.adParamInput, _
-            Len("" & "" & cmbDetail.Text & "" & ""), _
-            "" & "" & cmbDetail.Text & "" & "") 'stored procedure input parameter
+            Len(cmbDetail.Text), _
+            cmbDetail.Text) 'stored procedure input parameter
 
             .Parameters.Append(Prm) 'add more parameters
 
@@ -269,8 +267,8 @@ Partial Public Class frmHome
             Prm = .CreateParameter("pktable_name", _
             ADODB.DataTypeEnum.adVarChar, _
             ADODB.ParameterDirectionEnum.adParamInput, _
-            Len("" & "" & cmbMaster.Text & "" & ""), _
-            "" & "" & cmbMaster.Text & "" & "") 'stored procedure input parameter
+            Len(cmbMaster.Text), _
+            cmbMaster.Text) 'stored procedure input parameter
 
             .Parameters.Append(Prm) 'add more parameters
 
@@ -425,8 +423,8 @@ Partial Public Class frmHome
                 Prm = .CreateParameter("@pktable_name", _
                 ADODB.DataTypeEnum.adVarChar, _
                 ADODB.ParameterDirectionEnum.adParamInput, _
-                Len("" & "" & cmbMaster.Items(z) & "" & ""), _
-                "" & "" & cmbMaster.Items(z) & "" & "") 'stored procedure input parameter
+                Len("" & cmbMaster.Items(z)), _
+                "" & cmbMaster.Items(z)) 'stored procedure input parameter
 
                 .Parameters.Append(Prm) 'add more parameters
 
@@ -509,8 +507,8 @@ Partial Public Class frmHome
                 Prm = .CreateParameter("@pktable_name", _
                 ADODB.DataTypeEnum.adVarChar, _
                 ADODB.ParameterDirectionEnum.adParamInput, _
-                Len("" & "" & cmbMaster.Items(z) & "" & ""), _
-                "" & "" & cmbMaster.Items(z) & "" & "") 'stored procedure input parameter
+                Len("" & cmbMaster.Items(z)), _
+                "" & cmbMaster.Items(z)) 'stored procedure input parameter
 
                 .Parameters.Append(Prm) 'add more parameters
 

@@ -147,7 +147,7 @@ L0:
             If limitPKey > 1 Then
                 btnGenerate.Enabled = False
 
-                MsgBox("'ZenveRen Grid' template do not support code-generation for master-table having multiple primary-key fields.", 64, "ZenveRen")
+                MsgBox("'ZenveRen Grid' template do not support code-generation for master-table having multiple primary-key fields.", MsgBoxStyle.Information, "ZenveRen")
                 Exit Sub
 
             End If

@@ -88,8 +88,6 @@ Partial Public Class frmHome
         On Error GoTo errHAndler
         Me.cmbMaster.Items.Clear()
 
-        Dim cnADO As New ADODB.Connection
-        Dim rs As New ADODB.Recordset
         Dim cnADO2 As New ADODB.Connection
         Dim cmd As New ADODB.Command
 
@@ -136,7 +134,7 @@ errHAndler:
         ' failed is never read.
         Select Case Err.Number
             Case -2147467259
-                MsgBox(Err.Description, 16, "ZenveRen")
+                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
         End Select
         Exit Sub
 
@@ -146,8 +144,6 @@ errHAndler:
         On Error GoTo errHAndler
         Me.cmbDatabase.Items.Clear()
 
-        Dim cnADO As New ADODB.Connection
-        Dim rs As New ADODB.Recordset
         Dim cnADO2 As New ADODB.Connection
         Dim cmd As New ADODB.Command
         Dim rsDatabase As New ADODB.Recordset
@@ -182,7 +178,7 @@ errHAndler:
 errHAndler:
         Select Case Err.Number
             Case -2147467259
-                MsgBox(Err.Description, 16, "ZenveRen")
+                MsgBox(Err.Description, MsgBoxStyle.Critical, "ZenveRen")
         End Select
         Exit Sub
 

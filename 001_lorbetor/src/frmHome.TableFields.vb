@@ -27,12 +27,10 @@ Partial Public Class frmHome
     Private Sub fillChkMaster()
         On Error GoTo ERROR_HANDLER
         'Variables for ADO connections
-        Dim ADOCON As New ADODB.Connection
         Dim ADORstm As ADODB.Recordset
         Dim COM As ADODB.Command
         Dim DB As ADODB.Connection
         Dim PARAM As ADODB.Parameter
-        Dim rstADO As New ADODB.Recordset
 
         'Create a connection object.
         DB = New ADODB.Connection
@@ -207,7 +205,7 @@ EXIT_HANDLER:
         COM.CommandType = CommandTypeEnum.adCmdStoredProc
 
         'Create a parameter and append it to the parameters collection.
-        PARAM = COM.CreateParameter("table_name", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, Len("" & strTable & ""), "" & strTable & "")
+        PARAM = COM.CreateParameter("table_name", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, Len(strTable), strTable)
         COM.Parameters.Append(PARAM)
         RST = COM.Execute
 
@@ -315,7 +313,7 @@ EXIT_HANDLER:
         COM.CommandType = CommandTypeEnum.adCmdStoredProc
 
         'Create a parameter and append it to the parameters collection.
-        PARAM = COM.CreateParameter("table_name", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, Len("" & strDetail & ""), "" & strDetail & "")
+        PARAM = COM.CreateParameter("table_name", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, Len(strDetail), strDetail)
         COM.Parameters.Append(PARAM)
         RST = COM.Execute
 
@@ -359,12 +357,10 @@ EXIT_HANDLER:
     Private Sub fillChkDetail()
         On Error GoTo ERROR_HANDLER
         'Variables for ADO connections
-        Dim ADOCON As New ADODB.Connection
         Dim ADORstm As ADODB.Recordset
         Dim COM As ADODB.Command
         Dim DB As ADODB.Connection
         Dim PARAM As ADODB.Parameter
-        Dim rstADO As New ADODB.Recordset
 
         'Create a connection object.
         DB = New ADODB.Connection

@@ -10,7 +10,6 @@ Partial Public Class frmHome
 
 #Region " Windows Form Designer generated code "
 
-    Private FileName As String
     Dim x As Integer
     Dim y As Integer
     Dim z As Integer
@@ -18,7 +17,6 @@ Partial Public Class frmHome
     Dim k As Integer
     Dim chrHld As Char
     Dim x1 As Integer
-    Dim y1 As Integer
     Dim a1 As Integer
     Dim b1 As Integer
     Dim c1 As Integer

@@ -114,7 +114,7 @@ Module modVariables
         'For letters not contained in the table, assume average width
 
         For colCounter = 1 To strLength
-            ChrToTest = CStr(Mid$(strTemp, colCounter, 1))
+            ChrToTest = Mid$(strTemp, colCounter, 1)
 
             Select Case ChrToTest
                 Case "I", "f", "i", "j", "l", "t", " "    '7/10 width
@@ -163,7 +163,7 @@ Module modVariables
         Select Case strLength
             ' A length of 0 (empty or all-space input) matches no Case, so the function returns 0.
             Case 1, 2, 3, 4                 ' 1.00
-                CalcWidth = CInt(totSpaces)
+                CalcWidth = totSpaces
             Case 5, 6                       ' 10% adj
                 ' CInt rounds half to even; for example, 60 at length 6 gives 60 / 1.41 = 42.55,
                 ' which rounds to 43.

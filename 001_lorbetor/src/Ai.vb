@@ -62,30 +62,30 @@ Partial Public NotInheritable Class DatabaseSetupControl
     End Sub
 
     ''' <summary>
-    ''' Refills cells 21 and 23 for row P2 only and resets their selected values.
+    ''' Refills cells 21 and 23 for row rowIndex only and resets their selected values.
     ''' </summary>
-    Private Sub RebuildRowCombos(ByVal P1 As Integer, ByVal P2 As Integer)
+    Private Sub RebuildRowCombos(ByVal entryIndex As Integer, ByVal rowIndex As Integer)
         Me.Cursor = Cursors.WaitCursor
         Try
 
-            Dim ComboColuna As DataGridViewComboBoxCell = DirectCast(GetDataGridView1().Rows(P2).Cells(21), DataGridViewComboBoxCell)
-            Dim ComboColuna21 As DataGridViewComboBoxCell = DirectCast(GetDataGridView1().Rows(P2).Cells(23), DataGridViewComboBoxCell)
+            Dim ComboColuna As DataGridViewComboBoxCell = DirectCast(GetDataGridView1().Rows(rowIndex).Cells(21), DataGridViewComboBoxCell)
+            Dim ComboColuna21 As DataGridViewComboBoxCell = DirectCast(GetDataGridView1().Rows(rowIndex).Cells(23), DataGridViewComboBoxCell)
 
             ComboColuna.Items.Clear()
             ComboColuna21.Items.Clear()
 
             ' The old value is cleared along with the items, because a combo cell whose value is
             ' not in its item list raises a DataError when displayed.
-            GetDataGridView1().Rows(P2).Cells(21).Value = String.Empty
-            GetDataGridView1().Rows(P2).Cells(23).Value = String.Empty
+            GetDataGridView1().Rows(rowIndex).Cells(21).Value = String.Empty
+            GetDataGridView1().Rows(rowIndex).Cells(23).Value = String.Empty
 
             For w = 0 To AppSettings.ConfLan.Length - 1
 
                 If AppSettings.ConfLan(w).Tag = StringTable.GetString(311897489) Then
 
-                    If GetDataGridView1().Rows(P2).Cells(19).Value.ToString.Trim + StringTable.GetString(311900296) + GetDataGridView1().Rows(P2).Cells(20).Value.ToString.Trim = AppSettings.ConfLan(w).Info1 Then
+                    If GetDataGridView1().Rows(rowIndex).Cells(19).Value.ToString.Trim + StringTable.GetString(311900296) + GetDataGridView1().Rows(rowIndex).Cells(20).Value.ToString.Trim = AppSettings.ConfLan(w).Info1 Then
 
-                        If GetDataGridView1().Rows(P2).Cells(12).Value.ToString.Trim = AppSettings.ConfLan(w).Info4.Trim And GetDataGridView1().Rows(P2).Cells(13).Value.ToString.Trim = AppSettings.ConfLan(w).Info5.ToString.Trim Then
+                        If GetDataGridView1().Rows(rowIndex).Cells(12).Value.ToString.Trim = AppSettings.ConfLan(w).Info4.Trim And GetDataGridView1().Rows(rowIndex).Cells(13).Value.ToString.Trim = AppSettings.ConfLan(w).Info5.ToString.Trim Then
                             ComboColuna.Items.Add(AppSettings.ConfLan(w).Title.ToString.Trim)
 
                         End If

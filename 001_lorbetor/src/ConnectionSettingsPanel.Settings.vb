@@ -61,7 +61,7 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
         AppState.mySeguridadActual = AppState.mySeguridadServidor
     End Sub
 
-    Private Sub OnOptionOneCheckedChanged(ByVal e As Object, ByVal ae As EventArgs)
+    Private Sub OnOptionOneCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
             If rbOptionOne.Checked = True Then
                 rbOptionTwo.Checked = False
@@ -73,7 +73,7 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
         End Try
     End Sub
 
-    Private Sub OnOptionTwoCheckedChanged(ByVal e As Object, ByVal ae As EventArgs)
+    Private Sub OnOptionTwoCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
             If rbOptionTwo.Checked = True Then
                 rbOptionOne.Checked = False
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
         End Try
     End Sub
 
-    Private Sub OnOptionThreeCheckedChanged(ByVal e As Object, ByVal ae As EventArgs)
+    Private Sub OnOptionThreeCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
             If rbOptionThree.Checked = True Then
                 rbOptionOne.Checked = False
@@ -97,7 +97,7 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
         End Try
     End Sub
 
-    Private Sub OnOptionFourCheckedChanged(ByVal e As Object, ByVal ae As EventArgs)
+    Private Sub OnOptionFourCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
             If rbOptionFour.Checked = True Then
                 rbOptionFive.Checked = False
@@ -108,7 +108,7 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
         End Try
     End Sub
 
-    Private Sub OnOptionFiveCheckedChanged(ByVal e As Object, ByVal ae As EventArgs)
+    Private Sub OnOptionFiveCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
             If rbOptionFive.Checked = True Then
                 rbOptionFour.Checked = False

@@ -143,17 +143,17 @@ Partial Public NotInheritable Class ConnectionSettingsPanel
 
     'UserControl esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
             ' The flag is true only on an explicit Dispose call. On the finalizer path it is
             ' false, and managed objects such as the component container must not be touched.
-            If e AndAlso _components IsNot Nothing Then
+            If disposing AndAlso _components IsNot Nothing Then
                 _components.Dispose()
             End If
         Finally
             ' This sits in Finally so the base control still releases its handle and child
             ' controls even if disposing the component container throws.
-            MyBase.Dispose(e)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

@@ -7,114 +7,114 @@ Partial Public NotInheritable Class DatabaseSetupControl
     ''' such as ToString on a cell whose value is Nothing, ends the handler silently, and the cursor
     ''' is still reset afterwards.
     ''' </summary>
-    Private Sub HandleCellValueChanged(ByVal e As Object, ByVal os As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub HandleCellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Me.Cursor = Cursors.WaitCursor
         Try
             Dim nfila As Integer
             ' The entry index comes from the value in column 0, not from the row position, so each
             ' row must carry its own index into AppSettings.Entries and reordering the grid does
             ' not change which entry a row writes to.
-            nfila = Me.dtgLib.Rows(os.RowIndex).Cells.Item(0).Value
+            nfila = Me.dtgLib.Rows(e.RowIndex).Cells.Item(0).Value
 
 
-            If os.ColumnIndex = 0 Then
-                AppSettings.Entries(nfila).Column0 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            If e.ColumnIndex = 0 Then
+                AppSettings.Entries(nfila).Column0 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 1 Then
-                AppSettings.Entries(nfila).Column1 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 1 Then
+                AppSettings.Entries(nfila).Column1 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 2 Then
-                AppSettings.Entries(nfila).Column2 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 2 Then
+                AppSettings.Entries(nfila).Column2 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 3 Then
-                AppSettings.Entries(nfila).Column3 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 3 Then
+                AppSettings.Entries(nfila).Column3 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 4 Then
+            ElseIf e.ColumnIndex = 4 Then
                 ' Stores the raw cell value rather than its text, so Column4 receives whatever
                 ' type the cell holds.
-                AppSettings.Entries(nfila).Column4 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value
+                AppSettings.Entries(nfila).Column4 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
 
-            ElseIf os.ColumnIndex = 5 Then
-                AppSettings.Entries(nfila).Column5 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 5 Then
+                AppSettings.Entries(nfila).Column5 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 6 Then
-                AppSettings.Entries(nfila).Column6 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 6 Then
+                AppSettings.Entries(nfila).Column6 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 7 Then
-                AppSettings.Entries(nfila).Column7 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 7 Then
+                AppSettings.Entries(nfila).Column7 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 8 Then
-                AppSettings.Entries(nfila).Column8 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 8 Then
+                AppSettings.Entries(nfila).Column8 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 9 Then
-                AppSettings.Entries(nfila).Column9 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 9 Then
+                AppSettings.Entries(nfila).Column9 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 10 Then
-                AppSettings.Entries(nfila).Column10 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 10 Then
+                AppSettings.Entries(nfila).Column10 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 11 Then
-                AppSettings.Entries(nfila).Column11 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 11 Then
+                AppSettings.Entries(nfila).Column11 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 12 Then
-                AppSettings.Entries(nfila).Column12 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 12 Then
+                AppSettings.Entries(nfila).Column12 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 13 Then
-                AppSettings.Entries(nfila).Column13 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 13 Then
+                AppSettings.Entries(nfila).Column13 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 14 Then
-                AppSettings.Entries(nfila).Column14 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 14 Then
+                AppSettings.Entries(nfila).Column14 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 15 Then
+            ElseIf e.ColumnIndex = 15 Then
                 ' Check-box cells may hold DBNull, which is stored as False. IIf evaluates both
                 ' arguments, which does no harm here because both only read the cell.
-                AppSettings.Entries(nfila).Column15 = IIf(Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value)
+                AppSettings.Entries(nfila).Column15 = IIf(Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
 
-            ElseIf os.ColumnIndex = 16 Then
-                AppSettings.Entries(nfila).Column16 = IIf(Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value)
+            ElseIf e.ColumnIndex = 16 Then
+                AppSettings.Entries(nfila).Column16 = IIf(Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
 
-            ElseIf os.ColumnIndex = 17 Then
-                AppSettings.Entries(nfila).Column17 = IIf(Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value)
+            ElseIf e.ColumnIndex = 17 Then
+                AppSettings.Entries(nfila).Column17 = IIf(Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
 
-            ElseIf os.ColumnIndex = 18 Then
-                AppSettings.Entries(nfila).Column18 = IIf(Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value)
+            ElseIf e.ColumnIndex = 18 Then
+                AppSettings.Entries(nfila).Column18 = IIf(Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is DBNull.Value, False, Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
 
-            ElseIf os.ColumnIndex = 19 Then
-                AppSettings.Entries(nfila).Column19 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 19 Then
+                AppSettings.Entries(nfila).Column19 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
                 ' Rebuilds the column 20 choices for the new column 19 value and clears the
                 ' current column 20 choice.
-                Call RefreshComboOptions(AppSettings.Entries(nfila).Column0, os.RowIndex)
+                Call RefreshComboOptions(AppSettings.Entries(nfila).Column0, e.RowIndex)
                 ' A blank column 19 unticks the completion mark in column 18 and resets column 27
                 ' from the column 12 value. This is the only place the mark is cleared.
-                If Me.dtgLib.Rows(os.RowIndex).Cells(19).Value.ToString.Trim = String.Empty Then
-                    Me.dtgLib.Rows(os.RowIndex).Cells(18).Value = False
-                    Me.dtgLib.Rows(os.RowIndex).Cells(27).Value = CodeResolver.Resolve(Me.dtgLib.Rows(os.RowIndex).Cells(12).Value)
-                ElseIf Me.dtgLib.Rows(os.RowIndex).Cells(19).Value.ToString.Trim <> String.Empty Then
-                    Call RefreshRowStatus(os.RowIndex)
+                If Me.dtgLib.Rows(e.RowIndex).Cells(19).Value.ToString.Trim = String.Empty Then
+                    Me.dtgLib.Rows(e.RowIndex).Cells(18).Value = False
+                    Me.dtgLib.Rows(e.RowIndex).Cells(27).Value = CodeResolver.Resolve(Me.dtgLib.Rows(e.RowIndex).Cells(12).Value)
+                ElseIf Me.dtgLib.Rows(e.RowIndex).Cells(19).Value.ToString.Trim <> String.Empty Then
+                    Call RefreshRowStatus(e.RowIndex)
                 End If
 
-            ElseIf os.ColumnIndex = 20 Then
-                AppSettings.Entries(nfila).Column20 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
-                Call RebuildRowCombos(AppSettings.Entries(nfila).Column0, os.RowIndex)
-                If Me.dtgLib.Rows(os.RowIndex).Cells(20).Value.ToString.Trim <> String.Empty Then
-                    Call RefreshRowStatus(os.RowIndex)
+            ElseIf e.ColumnIndex = 20 Then
+                AppSettings.Entries(nfila).Column20 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
+                Call RebuildRowCombos(AppSettings.Entries(nfila).Column0, e.RowIndex)
+                If Me.dtgLib.Rows(e.RowIndex).Cells(20).Value.ToString.Trim <> String.Empty Then
+                    Call RefreshRowStatus(e.RowIndex)
                 End If
 
-            ElseIf os.ColumnIndex = 21 Then
-                AppSettings.Entries(nfila).Column21 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
-                If Me.dtgLib.Rows(os.RowIndex).Cells(21).Value.ToString.Trim <> String.Empty Then
-                    Call RefreshRowStatus(os.RowIndex)
+            ElseIf e.ColumnIndex = 21 Then
+                AppSettings.Entries(nfila).Column21 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
+                If Me.dtgLib.Rows(e.RowIndex).Cells(21).Value.ToString.Trim <> String.Empty Then
+                    Call RefreshRowStatus(e.RowIndex)
                 End If
 
-            ElseIf os.ColumnIndex = 22 Then
-                AppSettings.Entries(nfila).Column22 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 22 Then
+                AppSettings.Entries(nfila).Column22 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
 
-            ElseIf os.ColumnIndex = 23 Then
-                AppSettings.Entries(nfila).Column23 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 23 Then
+                AppSettings.Entries(nfila).Column23 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
                 ' Column24 is fetched even when column 23 is blank. It and Column25 are written to
                 ' the entry, not to grid cells 24 and 25.
                 AppSettings.Entries(nfila).Column24 = Me._itemRepository.GetScalarText(AppSettings.Entries(nfila).Column19, AppSettings.Entries(nfila).Column20, AppSettings.Entries(nfila).Column23)
-                If Me.dtgLib.Rows(os.RowIndex).Cells(23).Value.ToString.Trim <> String.Empty Then
+                If Me.dtgLib.Rows(e.RowIndex).Cells(23).Value.ToString.Trim <> String.Empty Then
                     Try
                         ' Column25 comes from the alternate lookup when the scalar text equals
                         ' either of two table strings, and from the keyed lookup otherwise. A
@@ -128,30 +128,30 @@ Partial Public NotInheritable Class DatabaseSetupControl
                     Catch ex As Exception
 
                     End Try
-                    Call RefreshRowStatus(os.RowIndex)
+                    Call RefreshRowStatus(e.RowIndex)
                 End If
 
-            ElseIf os.ColumnIndex = 24 Then
-                AppSettings.Entries(nfila).Column24 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 24 Then
+                AppSettings.Entries(nfila).Column24 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 25 Then
-                AppSettings.Entries(nfila).Column25 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 25 Then
+                AppSettings.Entries(nfila).Column25 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 26 Then
-                AppSettings.Entries(nfila).Column26 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 26 Then
+                AppSettings.Entries(nfila).Column26 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 27 Then
-                AppSettings.Entries(nfila).Column27 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 27 Then
+                AppSettings.Entries(nfila).Column27 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
-            ElseIf os.ColumnIndex = 28 Then
-                AppSettings.Entries(nfila).Column28 = Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value.ToString
+            ElseIf e.ColumnIndex = 28 Then
+                AppSettings.Entries(nfila).Column28 = Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
 
             End If
 
             ' A resize happens only for non-empty text, so clearing a cell never shrinks its
             ' column.
-            If Convert.ToString(Me.dtgLib.Rows(os.RowIndex).Cells(os.ColumnIndex).Value).Trim <> String.Empty Then
-                Me.dtgLib.AutoResizeColumn(os.ColumnIndex)
+            If Convert.ToString(Me.dtgLib.Rows(e.RowIndex).Cells(e.ColumnIndex).Value).Trim <> String.Empty Then
+                Me.dtgLib.AutoResizeColumn(e.ColumnIndex)
             End If
         Catch ex As Exception
 
@@ -160,14 +160,14 @@ Partial Public NotInheritable Class DatabaseSetupControl
     End Sub
 
     ''' <summary>
-    ''' Marks row e complete, with column 18 ticked and status text in column 27, once columns 19,
+    ''' Marks row rowIndex complete, with column 18 ticked and status text in column 27, once columns 19,
     ''' 20, 21 and 23 are all non-blank. An incomplete row is left unchanged. Because it uses And,
     ''' all four cells are always read, and a Nothing value in any of them throws to the caller.
     ''' </summary>
-    Private Sub RefreshRowStatus(ByVal e As Integer)
-        If Me.dtgLib.Rows(e).Cells(19).Value.ToString.Trim <> String.Empty And Me.dtgLib.Rows(e).Cells(20).Value.ToString.Trim <> String.Empty And Me.dtgLib.Rows(e).Cells(21).Value.ToString.Trim <> String.Empty And Me.dtgLib.Rows(e).Cells(23).Value.ToString.Trim <> String.Empty Then
-            Me.dtgLib.Rows(e).Cells(18).Value = True
-            Me.dtgLib.Rows(e).Cells(27).Value = StringTable.GetText(311898482)
+    Private Sub RefreshRowStatus(ByVal rowIndex As Integer)
+        If Me.dtgLib.Rows(rowIndex).Cells(19).Value.ToString.Trim <> String.Empty And Me.dtgLib.Rows(rowIndex).Cells(20).Value.ToString.Trim <> String.Empty And Me.dtgLib.Rows(rowIndex).Cells(21).Value.ToString.Trim <> String.Empty And Me.dtgLib.Rows(rowIndex).Cells(23).Value.ToString.Trim <> String.Empty Then
+            Me.dtgLib.Rows(rowIndex).Cells(18).Value = True
+            Me.dtgLib.Rows(rowIndex).Cells(27).Value = StringTable.GetText(311898482)
         End If
     End Sub
 
@@ -175,7 +175,7 @@ Partial Public NotInheritable Class DatabaseSetupControl
     ''' Shows help text for the current column. Columns 19, 20, 21 and 23 share one text, and any
     ''' other column leaves the previous text in place.
     ''' </summary>
-    Private Sub UpdateHelpText(ByVal e As Object, ByVal os As System.EventArgs)
+    Private Sub UpdateHelpText(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.Cursor = Cursors.WaitCursor
         Try
             Dim VxCod As String = StringTable.GetText(311898374)
@@ -279,20 +279,20 @@ Partial Public NotInheritable Class DatabaseSetupControl
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the column 20 choices for row ik alone, with the same filter as
+    ''' Rebuilds the column 20 choices for row rowIndex alone, with the same filter as
     ''' PopulateAllComboOptions.
     ''' </summary>
-    Private Sub RefreshComboOptions(ByVal e As Integer, ByVal ik As Integer)
+    Private Sub RefreshComboOptions(ByVal entryIndex As Integer, ByVal rowIndex As Integer)
         Me.Cursor = Cursors.WaitCursor
         Try
-            Dim tp As DataGridViewComboBoxCell = CType(Me.dtgLib.Rows(ik).Cells(20), DataGridViewComboBoxCell)
+            Dim tp As DataGridViewComboBoxCell = CType(Me.dtgLib.Rows(rowIndex).Cells(20), DataGridViewComboBoxCell)
             tp.Items.Clear()
             ' The value is cleared before the list is refilled so the cell never keeps a choice
             ' that belonged to the previous column 19 value.
-            Me.dtgLib.Rows(ik).Cells(20).Value = String.Empty
+            Me.dtgLib.Rows(rowIndex).Cells(20).Value = String.Empty
             For i As Integer = 0 To AppSettings.Entries.Length - 1
                 If AppSettings.Entries(i).Column3 = StringTable.GetText(311897489) Then
-                    If Me.dtgLib.Rows(ik).Cells(19).Value.ToString.Trim = AppSettings.Entries(i).Column5 Then
+                    If Me.dtgLib.Rows(rowIndex).Cells(19).Value.ToString.Trim = AppSettings.Entries(i).Column5 Then
                         If tp.Items.Contains(AppSettings.Entries(i).Column7.ToString.Trim) Then
                             Continue For
                         Else

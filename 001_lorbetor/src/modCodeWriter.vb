@@ -55,9 +55,10 @@ Module modCodeWriter
     End Sub
 
     ''' <summary>
-    ''' The generated code's way to the database, through ADODB with the connection values the code
-    ''' was generated with: RunSql runs a statement (? for each value) or a stored procedure and
-    ''' returns the rows as a table of the named columns, the ...YN flags as True/False.
+    ''' The generated code's way to the database, through ADODB with the connection values and the
+    ''' authentication (SSPI only for Windows) the code was generated with: RunSql runs a statement
+    ''' (? for each value) or a stored procedure and returns the rows as a table of the named
+    ''' columns, the ...YN flags as True/False.
     ''' </summary>
     Public Sub WriteDataAccess(ByVal scope As String)
         Emit("    " & scope & " Function RunSql(ByVal sql As String, ByVal procedure As Boolean, ByVal columns As String(), ByVal ParamArray values As Object()) As DataTable")
@@ -65,7 +66,7 @@ Module modCodeWriter
         Emit("        cn.Provider = !@#SQLOLEDB.1!@#")
         Emit("        cn.Properties(!@#Data Source!@#).Value = !@#" & sisDataSource & "!@#")
         Emit("        cn.Properties(!@#Initial Catalog!@#).Value = !@#" & sisDatabase & "!@#")
-        Emit("        cn.Properties(!@#Integrated Security!@#).Value = !@#SSPI!@#")
+        If CBool(GetSetting("ZenveRen", "Settings", "WinAuth", "True")) Then Emit("        cn.Properties(!@#Integrated Security!@#).Value = !@#SSPI!@#")
         Emit("        cn.Properties(!@#User ID!@#).Value = !@#" & sisUserID & "!@#")
         Emit("        cn.Properties(!@#Password!@#).Value = !@#" & sisPassword & "!@#")
         Emit("        cn.Open()")

@@ -33,8 +33,15 @@ Public Class GenerateTests
             Screen.RunGenerated("GenerateTests.ClassicScreenFindsAddsSavesDeletes", Screen.Build(Path.Combine(Screen.Output("CustomerClassic-Wide"), "Customer")))
             Return
         End If
-        Dim output = Path.Combine(Screen.Generate(False, "Customer", "", "Classic - Wide"), "Customer")
+        ' SQL Server authentication: the screen connects (and saves) with the login alone, no SSPI.
+        Dim output = Path.Combine(Screen.Generate(False, "Customer", "", "Classic - Wide", login:="zenveren"), "Customer")
+        SaveSetting("ZenveRen", "Settings", "SQLAuth", "False")
+        SaveSetting("ZenveRen", "Settings", "WinAuth", "True")
+        SaveSetting("ZenveRen", "Settings", "User", "")
         Assert.Contains(Screen.Messages, Function(m) m.StartsWith("VB.Net 2003 + SQL Code successfully generated"))
+        Dim data = File.ReadAllText(Path.Combine(output, "modCustomer.vb"))
+        Assert.Contains("cn.Properties(""User ID"").Value = ""zenveren""", data)
+        Assert.DoesNotContain("SSPI", data)
         Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmCustomer.resx", "frmCustomer.vb", "frmSearchCustomer.resx", "frmSearchCustomer.vb", "modCustomer.vb"}, Files(output))
         Dim project = File.ReadAllText(Path.Combine(output, "MyProject.vbproj"))
         Assert.Contains("<StartupObject>MyProject.frmCustomer</StartupObject>", project)
@@ -86,6 +93,8 @@ Public Class GenerateTests
         Assert.Equal({"MyProject.sln", "MyProject.vbproj", "frmCustomer.resx", "frmCustomer.vb", "modCustomer.vb"}, Files(delux))
         Dim code = File.ReadAllText(Path.Combine(delux, "frmCustomer.vb"))
         Assert.Contains("FindRow(txtFind.Text)", code)
+        ' Windows authentication keeps the SSPI line.
+        Assert.Contains("cn.Properties(""Integrated Security"").Value = ""SSPI""", File.ReadAllText(Path.Combine(delux, "modCustomer.vb")))
         ' Trim: a box as wide as its field.
         Assert.Contains("txtCity.SetBounds(150, 62, 215, 20)", code)
         Dim spirit = Path.Combine(Screen.Generate(False, "Customer", "", "Spirit - Wide"), "Customer")

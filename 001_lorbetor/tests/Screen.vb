@@ -97,9 +97,17 @@ Public Class Screen
         Return f
     End Function
 
-    ''' <summary>Server localhost, database Sample, tables listed: the steps later jobs start from.</summary>
-    Public Shared Function Connected() As lorbetor.frmHome
+    ''' <summary>
+    ''' Server localhost, database Sample, tables listed: the steps later jobs start from; with a
+    ''' login, SQL Server authentication with it as user and password.
+    ''' </summary>
+    Public Shared Function Connected(Optional ByVal login As String = "") As lorbetor.frmHome
         Dim f = Home()
+        If login <> "" Then
+            f.rbSQLServer.Checked = True
+            f.txtUser.Text = login
+            f.txtPasswd.Text = login
+        End If
         f.txtServer.Text = "localhost"
         f.btnServerLogin.PerformClick()
         f.cmbDatabase.SelectedItem = "Sample"
@@ -112,11 +120,11 @@ Public Class Screen
     ''' folder; a foreign key's display column is CategoryName, and Code an extra one. Returns the
     ''' output folder.
     ''' </summary>
-    Public Shared Function Generate(ByVal view As Boolean, ByVal master As String, ByVal detail As String, ByVal layout As String, Optional ByVal procedure As Boolean = False) As String
+    Public Shared Function Generate(ByVal view As Boolean, ByVal master As String, ByVal detail As String, ByVal layout As String, Optional ByVal procedure As Boolean = False, Optional ByVal login As String = "") As String
         Dim folder = Output(master & detail & layout.Replace(" ", ""))
         If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         IO.Directory.CreateDirectory(folder)
-        Dim f = Connected()
+        Dim f = Connected(login)
         f.rbView.Checked = view
         If detail = "" Then f.rbMaster.Checked = True Else f.rbDetail.Checked = True
         f.rbStoredProc.Checked = procedure

@@ -2,7 +2,7 @@
 # Starts the SQL Server stand-in: installs PostgreSQL where it is missing, starts its server,
 # loads the SQL Server catalog into template1 and (re)creates the databases master and Sample.
 # The operating-system user gets a role, so Integrated Security=SSPI (the local socket) works, and
-# the SQL login zenveren (password zenveren) reads every database over TCP.
+# the SQL login zenveren (password zenveren) reads and writes every database over TCP.
 set -euo pipefail
 here="$(cd "$(dirname "$0")" && pwd)"
 if ! command -v pg_lsclusters >/dev/null; then
@@ -25,6 +25,7 @@ SELECT 'CREATE ROLE "$me" LOGIN SUPERUSER' WHERE NOT EXISTS (SELECT FROM pg_role
 \\gexec
 SELECT 'CREATE ROLE zenveren LOGIN PASSWORD ''zenveren'' IN ROLE pg_read_all_data' WHERE NOT EXISTS (SELECT FROM pg_roles WHERE rolname = 'zenveren')
 \\gexec
+GRANT pg_write_all_data TO zenveren;
 DROP DATABASE IF EXISTS master;
 DROP DATABASE IF EXISTS "Sample";
 SQL
